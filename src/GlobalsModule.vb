@@ -214,4 +214,7 @@ Module GlobalsModule
                  "Segmented Turning", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
+    Public Sub AnyMessage(ByVal Msg As String)
+        MessageBox.Show(Msg, "Segmented Turning", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
 End Module

@@ -29,7 +29,7 @@ Public Class IndexWheelsForm
         Close()
     End Sub
 
-    Private Sub Panel1_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
+    Friend Sub Panel1_Paint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
         ' Reads the checked button before drawing, so the wheel always shows the current choice.
         ' 15 is checked in the designer, so a count is always set here.
         Call GetIndexWheelSegments()

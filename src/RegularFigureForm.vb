@@ -28,7 +28,7 @@ Public Class RegularFigureForm
     ''' <summary>
     ''' Draws a spoke from the panel centre to each vertex, then joins the vertices.
     ''' </summary>
-    Private Sub Panel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
+    Friend Sub Panel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
         Dim ptKircle As New List(Of PointF)
         ptKircle.Clear()
         Dim radius As Single = RegularFigureSize

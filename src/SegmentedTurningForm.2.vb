@@ -333,6 +333,12 @@ Partial Public Class SegmentedTurningForm
         DataGridView1.Rows(0).Cells(9).ReadOnly = True
 
     End Sub
+    Private Sub AddRowToGrid()
+        ' The base is row 0, so the row count is the number of the new ring, e.g. "6,,,,,,,,,".
+        Dim inits() As String = Split(DataGridView1.RowCount.ToString & ",,,,,,,,,", ",")
+        DataGridView1.Rows.Add(inits)
+        isDirty = True
+    End Sub
     Private Sub RemoveAllRowsFromDataGrid()
         Try
             DataGridView1.Columns.Clear()
@@ -591,27 +597,27 @@ Partial Public Class SegmentedTurningForm
                     ' If the value does not convert, CInt throws. The catch below swallows the
                     ' exception and leaves the cell as typed.
                     tempInt = CInt(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
-                    DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = tempInt.ToString("N0")
+                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), tempInt.ToString("N0"))
                     If LinkNumberOfSegmentsAndAngle Then
                         ' Mitre angle is 180 divided by the segment count. For example, 12
                         ' segments gives 15.00.
-                        DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 1).Value = _
-                                           (180 / tempInt).ToString("N2")
+                        SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 1), _
+                                           (180 / tempInt).ToString("N2"))
                     End If
 
                 Case 3 ' mitre angle
                     tempSingle = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
-                    DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = tempSingle.ToString("N2")
+                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), tempSingle.ToString("N2"))
                     If LinkNumberOfSegmentsAndAngle Then
                         ' This is the inverse of the segment-count link. For example, an angle of
                         ' 15 gives 12 segments.
-                        DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex - 1).Value = _
-                                           (180 / tempSingle).ToString("N0")
+                        SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex - 1), _
+                                           (180 / tempSingle).ToString("N0"))
                     End If
 
                 Case 4, 5, 6 ' Thickness,Width,Radius
                     singleResult = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
-                    DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = singleResult.ToString("N2")
+                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), singleResult.ToString("N2"))
 
             End Select
         Catch ex As Exception
@@ -623,5 +629,468 @@ Partial Public Class SegmentedTurningForm
         isDirty = True
         ErrorValue = String.Empty
 
+    End Sub
+    ''' <summary>
+    ''' Writes the value only when it differs. Mono raises CellValueChanged whenever a Value is set,
+    ''' .NET only on a change, so an equal write would call the handler again without end.
+    ''' </summary>
+    Private Sub SetCell(ByVal Cell As DataGridViewCell, ByVal Value As String)
+        If CStr(Cell.Value) <> Value Then Cell.Value = Value
+    End Sub
+    Private Sub TitleTextBox_TextChanged(sender As Object, e As System.EventArgs) Handles TitleTextBox.TextChanged
+        ' The title is saved with the project.
+        isDirty = True
+    End Sub
+    Private Sub TitleTextBox_Click(sender As Object, e As System.EventArgs) Handles TitleTextBox.Click
+        TitleTextBox.SelectAll()
+    End Sub
+    Private Sub LineNumberButton_Click(sender As System.Object, e As System.EventArgs) Handles LineNumberButton.Click
+        RowNumbersFlag = Not RowNumbersFlag
+        For Each Row As DataGridViewRow In DataGridView1.Rows
+            ' Row 0 is the base, so each ring's row number is its ring number.
+            If RowNumbersFlag Then Row.HeaderCell.Value = Row.Index.ToString Else Row.HeaderCell.Value = Nothing
+        Next
+    End Sub
+    Private Sub ToolStripButtonCalculate_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonCalculate.Click
+        mnuCalculateLength.PerformClick()
+    End Sub
+    Private Sub RadioButton_CheckedChanged(sender As Object, e As System.EventArgs) Handles TanRadioButton.CheckedChanged, SinRadioButton.CheckedChanged
+        ' Both buttons raise this on a change; only the one now checked recomputes.
+        If CType(sender, RadioButton).Checked Then mnuCalculateLength.PerformClick()
+    End Sub
+    ''' <summary>
+    ''' For each ring: Seg. Length = 2 x Radius x tan(Mitre Angle), or x sin when SinRadioButton is
+    ''' checked (the radius then reaches the segment's corner, not its flat); Vernier Length = Seg.
+    ''' Length - 2 x Seg. Width x tan(Mitre Angle), the segment's inner side; Total Length = #
+    ''' Segments x Seg. Length. For example 12 segments, 15 degrees, width 20 and radius 100 give
+    ''' 53.59, 42.87 and 643.
+    ''' </summary>
+    Private Sub mnuCalculateLength_Click(sender As System.Object, e As System.EventArgs) Handles mnuCalculateLength.Click
+        ' Writing the results raises CellValueChanged, which clears ErrorValue, so the error is kept
+        ' here and set after the last write.
+        Dim Errors As String = String.Empty
+        For RowNumber As Integer = 1 To DataGridView1.RowCount - 1
+            Dim Cells As DataGridViewCellCollection = DataGridView1.Rows(RowNumber).Cells
+            Dim Values(6) As Double
+            Dim Computed As Boolean = True
+            For Each ColumnNumber As Integer In {2, 3, 5, 6}
+                Dim s As String = Trim(CStr(Cells(ColumnNumber).Value))
+                If s = String.Empty Then
+                    ' An empty width counts as 0; without segments, angle or radius there is nothing to compute.
+                    If ColumnNumber <> 5 Then Computed = False
+                ElseIf IsNumeric(s) Then
+                    Values(ColumnNumber) = CDbl(s)
+                Else
+                    Errors = "Ring " & CStr(Cells(0).Value) & ": " & DataGridView1.Columns(ColumnNumber).HeaderText & _
+                        " '" & s & "' is not a number."
+                    Computed = False
+                End If
+            Next
+            If Computed Then
+                Dim Angle As Double = Values(3) * Cvt2Radian
+                Dim SegmentLength As Double = 2 * Values(6) * Tan(Angle)
+                If SinRadioButton.Checked Then SegmentLength = 2 * Values(6) * Sin(Angle)
+                ' No group separator: the saved file is comma separated and read back with Val.
+                Cells(7).Value = SegmentLength.ToString("0.00")
+                Cells(8).Value = (SegmentLength - 2 * Values(5) * Tan(Angle)).ToString("0.00")
+                Cells(9).Value = (Values(2) * SegmentLength).ToString("0")
+            Else
+                Cells(7).Value = Nothing
+                Cells(8).Value = Nothing
+                Cells(9).Value = Nothing
+            End If
+        Next
+        ErrorValue = Errors
+        AnyErrors(ErrorValue)
+    End Sub
+    Private Sub mnuNumberOfRings_Click(sender As System.Object, e As System.EventArgs) Handles mnuNumberOfRings.Click
+        Dim Answer As String = InputBox("Number of rings", "Segmented Turning", (DataGridView1.RowCount - 1).ToString)
+        ' An empty or cancelled answer, or one below 1, changes nothing.
+        If Not IsNumeric(Answer) OrElse CInt(Answer) < 1 Then Exit Sub
+        TotalNumberOfRings = CInt(Answer)
+        Do While DataGridView1.RowCount - 1 < TotalNumberOfRings
+            AddRowToGrid()
+        Loop
+        Do While DataGridView1.RowCount - 1 > TotalNumberOfRings
+            DataGridView1.Rows.RemoveAt(DataGridView1.RowCount - 1)
+            isDirty = True
+        Loop
+    End Sub
+    Private Sub mnuSetColumValue_Click(sender As System.Object, e As System.EventArgs) Handles mnuSetColumValue.Click
+        SetColumnValueForm.ShowDialog()
+        If CancelColumValue Then Exit Sub
+        Dim Column As DataGridViewColumn = DataGridView1.Columns.Cast(Of DataGridViewColumn).First(Function(C) C.HeaderText = ColumnName)
+        For RowNumber As Integer = 1 To DataGridView1.RowCount - 1
+            ' Each write raises CellValueChanged, which formats the value and links segments and angle.
+            DataGridView1.Rows(RowNumber).Cells(Column.Index).Value = ColumnValue
+        Next
+    End Sub
+    Private Sub mnuPageSetup_Click(sender As System.Object, e As System.EventArgs) Handles mnuPageSetup.Click
+        ' Load gave the dialog the print document's own PageSettings, so its margins apply to the print.
+        PageSetupDialog1.ShowDialog()
+    End Sub
+    Private Sub mnuPrint_Click(sender As System.Object, e As System.EventArgs) Handles mnuPrint.Click
+        If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then PrintDocument1.Print()
+    End Sub
+    Private Sub mnuPrintPreview_Click(sender As System.Object, e As System.EventArgs) Handles mnuPrintPreview.Click
+        PrintPreviewDialog1.ShowDialog()
+    End Sub
+    Private Sub mnuIndexWheels_Click(sender As System.Object, e As System.EventArgs) Handles mnuIndexWheels.Click
+        IndexWheelsForm.ShowDialog()
+        If Not IndexWheelCancel Then PrintDocument1.Print()
+        ' A zero count gives PrintDocument1 back to the project.
+        IndexWheelSegments = 0
+    End Sub
+    Private Sub mnuDrawRegularFigure_Click(sender As System.Object, e As System.EventArgs) Handles mnuDrawRegularFigure.Click
+        RegularFigureForm.ShowDialog()
+        If Not RegularFigureCancel Then PrintDocument1.Print()
+        RegularFigureSides = 0
+    End Sub
+    Private Sub mnuDrawGrid_Click(sender As System.Object, e As System.EventArgs) Handles mnuDrawGrid.Click
+        ' An empty, cancelled or non-positive answer prints nothing.
+        GridSize = Val(InputBox("Grid spacing in mm", "Draw Grid", "10"))
+        If GridSize <= 0 Then Exit Sub
+        HighlightGridSize = Val(InputBox("Highlight a line every ... mm", "Draw Grid", "50"))
+        If HighlightGridSize <= 0 Then Exit Sub
+        DrawGridFlag = True
+        PrintDocument1.Print()
+        DrawGridFlag = False
+    End Sub
+    Private Sub IndexWheelToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles IndexWheelToolStripButton.Click
+        mnuIndexWheels.PerformClick()
+    End Sub
+    Private Sub RegularFigureToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles RegularFigureToolStripButton.Click
+        mnuDrawRegularFigure.PerformClick()
+    End Sub
+    Private Sub GridToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles GridToolStripButton.Click
+        mnuDrawGrid.PerformClick()
+    End Sub
+    Private Sub PrintDocument1_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
+        ' Every print or preview starts again at the first page and row.
+        RowNum = 0
+        PageNum = 1
+        PartImagePrinted = 0
+        PrintTableFlag = False
+        DrawImageProfileFlag = False
+        StockListFlag = False
+        StockList.Clear()
+    End Sub
+    ''' <summary>
+    ''' Prints an index wheel, a regular figure or a grid while one is chosen, else the project: the
+    ''' header on every page, then the table, the profile, the stock list and the pictures, each
+    ''' going on to the next page when the room left is short.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        Dim M As Rectangle = e.MarginBounds
+        If IndexWheelSegments > 0 Then
+            Dim Side As Integer = Math.Min(M.Width, M.Height)
+            PrintPanel(IndexWheelsForm.Panel1, New Size(Side, Side), e, AddressOf IndexWheelsForm.Panel1_Paint)
+            Exit Sub
+        End If
+        If RegularFigureSides > 0 Then
+            PrintPanel(RegularFigureForm.Panel1, M.Size, e, AddressOf RegularFigureForm.Panel1_Paint)
+            Exit Sub
+        End If
+        If DrawGridFlag Then
+            ' cvtFactor turns mm into hundredths of an inch, the page's unit, so the grid prints to size.
+            Dim StepSize As Single = GridSize * cvtFactor
+            Dim Every As Integer = Math.Max(1, CInt(HighlightGridSize / GridSize))
+            Dim Light As New Pen(GridColor, 1), Heavy As New Pen(GridColor, 4)
+            For i As Integer = 0 To CInt(Int(M.Width / StepSize))
+                e.Graphics.DrawLine(If(i Mod Every = 0, Heavy, Light), M.Left + i * StepSize, M.Top, M.Left + i * StepSize, M.Bottom)
+            Next
+            For i As Integer = 0 To CInt(Int(M.Height / StepSize))
+                e.Graphics.DrawLine(If(i Mod Every = 0, Heavy, Light), M.Left, M.Top + i * StepSize, M.Right, M.Top + i * StepSize)
+            Next
+            Exit Sub
+        End If
+
+        Dim TextFont As New Font("Calibri", 10)
+        Dim LineHeight As Single = TextFont.GetHeight(e.Graphics) + 6
+        Dim y As Single = M.Top
+        e.Graphics.DrawString(TitleTextBox.Text, New Font("Calibri", 14, FontStyle.Bold), Brushes.Black, M.Left, y)
+        y += 30
+        e.Graphics.DrawString("by " & Creator & "    " & OpenFileName & "    " & Now.ToShortDateString & "    Page " & PageNum, _
+                              TextFont, Brushes.Black, M.Left, y)
+        y += 2 * LineHeight
+        Dim Top As Single = y
+        If Not PrintTableFlag Then
+            ' The columns keep the grid's proportions across the page.
+            Dim Scale As Single = M.Width / DataGridView1.Columns.GetColumnsWidth(DataGridViewElementStates.None)
+            PrintRow(e.Graphics, DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(C) C.HeaderText).ToArray, _
+                     M.Left, y, LineHeight, Scale, Color.Gainsboro, TextFont)
+            y += LineHeight
+            Do While RowNum < DataGridView1.RowCount
+                If y + LineHeight > M.Bottom Then
+                    e.HasMorePages = True : PageNum += 1 : Exit Sub
+                End If
+                Dim Cells() As String = DataGridView1.Rows(RowNum).Cells.Cast(Of DataGridViewCell).Select(Function(C) CStr(C.Value)).ToArray
+                Dim Back As Color = Color.White
+                If Not IsEven(RowNum) Then Back = RowAlternatingColor
+                ' A ring number ending in * is highlighted, as the grid's quick help says.
+                If Trim(Cells(0)).EndsWith("*") Then Back = Color.Yellow
+                PrintRow(e.Graphics, Cells, M.Left, y, LineHeight, Scale, Back, TextFont)
+                y += LineHeight
+                RowNum += 1
+            Loop
+            PrintTableFlag = True
+            y += LineHeight
+        End If
+        If PrintProjectProfile And Not DrawImageProfileFlag Then
+            If M.Bottom - y < M.Height / 3 And y > Top Then
+                e.HasMorePages = True : PageNum += 1 : Exit Sub
+            End If
+            DrawProjectProfile()
+            If Not DrawError Then
+                Dim k As Single = Math.Min((M.Bottom - y) / ObjectSize.Height, M.Width / ObjectSize.Width)
+                e.Graphics.DrawImage(bmpDrawingSurface, New RectangleF(M.Left, y, ObjectSize.Width * k, ObjectSize.Height * k), _
+                                     New RectangleF(0, 0, ObjectSize.Width, ObjectSize.Height), GraphicsUnit.Pixel)
+                y += ObjectSize.Height * k + LineHeight
+            End If
+            DrawImageProfileFlag = True
+        End If
+        If Not StockListFlag Then
+            If StockList.Count = 0 Then
+                ' GetData writes the repaired base back into the grid; printing is no change.
+                Dim WasDirty As Boolean = isDirty
+                GetStockList(Split(GetData(), vbCrLf))
+                isDirty = WasDirty
+            End If
+            If y + (StockList.Count + 1) * LineHeight > M.Bottom And y > Top Then
+                e.HasMorePages = True : PageNum += 1 : Exit Sub
+            End If
+            e.Graphics.DrawString("Stock List", New Font(TextFont, FontStyle.Bold), Brushes.Black, M.Left, y)
+            For Each Item As String In StockList
+                y += LineHeight
+                e.Graphics.DrawString(Item, TextFont, Brushes.Black, M.Left, y)
+            Next
+            y += 2 * LineHeight
+            StockListFlag = True
+        End If
+        YposForImages = y
+        Dim Panels() As RichPanel = {RichPanel1, RichPanel2}
+        Do While PartImagePrinted < Panels.Length
+            Dim Picture As Image = Panels(PartImagePrinted).BackgroundImage
+            If Picture IsNot Nothing Then
+                If M.Bottom - YposForImages < M.Height / 3 And YposForImages > Top Then
+                    e.HasMorePages = True : PageNum += 1 : Exit Sub
+                End If
+                ' The picture keeps its proportions within the page's width and the room left.
+                Dim k As Single = Math.Min((M.Bottom - YposForImages) / Picture.Height, M.Width / Picture.Width)
+                e.Graphics.DrawImage(Picture, M.Left, YposForImages, Picture.Width * k, Picture.Height * k)
+                YposForImages += Picture.Height * k + LineHeight
+            End If
+            PartImagePrinted += 1
+        Loop
+    End Sub
+    Private Sub PrintRow(ByVal Gr As Graphics, ByVal Texts() As String, ByVal x As Single, ByVal y As Single, ByVal Height As Single, _
+                         ByVal Scale As Single, ByVal Back As Color, ByVal TextFont As Font)
+        For ColumnNumber As Integer = 0 To Texts.Length - 1
+            Dim Width As Single = DataGridView1.Columns(ColumnNumber).Width * Scale
+            Gr.FillRectangle(New SolidBrush(Back), x, y, Width, Height)
+            Gr.DrawRectangle(Pens.Gray, x, y, Width, Height)
+            Gr.DrawString(Texts(ColumnNumber), TextFont, Brushes.Black, New RectangleF(x + 2, y + 3, Width - 4, Height - 3))
+            x += Width
+        Next
+    End Sub
+    ''' <summary>
+    ''' Prints a panel of IndexWheelsForm or RegularFigureForm as its own Paint handler draws it, at
+    ''' the page's top left margin, one pixel to the hundredth of an inch that the page counts in.
+    ''' </summary>
+    Private Sub PrintPanel(ByVal P As Panel, ByVal Area As Size, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Paint As PaintEventHandler)
+        Dim OldSize As Size = P.Size
+        P.Size = Area
+        e.Graphics.TranslateTransform(e.MarginBounds.Left, e.MarginBounds.Top)
+        Paint(P, New PaintEventArgs(e.Graphics, New Rectangle(Point.Empty, Area)))
+        e.Graphics.ResetTransform()
+        P.Size = OldSize
+    End Sub
+    ''' <summary>
+    ''' Draws a half section of the bowl to scale into bmpDrawingSurface, the centre line on the left:
+    ''' the base from the base cell ("Base DxHmm") and each ring with a thickness and radius stacked
+    ''' on it, its outline a curve of the CurveTension setting. ObjectSize is the part drawn on.
+    ''' DrawError is set, and Msg1 shown, when the base can't be read.
+    ''' </summary>
+    Private Sub DrawProjectProfile()
+        Const Margin As Integer = 20
+        Dim Base() As String = Split(Mid(CStr(DataGridView1.Rows(0).Cells(0).Value) & "", 6), "x")
+        DrawError = Base.Length <> 2 OrElse Val(Base(0)) <= 0 OrElse Val(Base(1)) <= 0
+        If DrawError Then
+            AnyMessage(Msg1)
+            Exit Sub
+        End If
+        ' Each part as outer radius, inner radius, bottom and top, in mm from the centre line and the foot.
+        Dim Parts As New List(Of Single())
+        Dim Height As Single = Val(Base(1))
+        Dim Widest As Single = Val(Base(0)) / 2
+        Parts.Add({Widest, 0, 0, Height})
+        For RowNumber As Integer = 1 To DataGridView1.RowCount - 1
+            Dim Thickness As Single = Val(CStr(DataGridView1.Rows(RowNumber).Cells(4).Value))
+            Dim Width As Single = Val(CStr(DataGridView1.Rows(RowNumber).Cells(5).Value))
+            Dim Radius As Single = Val(CStr(DataGridView1.Rows(RowNumber).Cells(6).Value))
+            If Thickness <= 0 Or Radius <= 0 Then Continue For
+            Parts.Add({Radius, Math.Max(0, Radius - Width), Height, Height + Thickness})
+            Height += Thickness
+            Widest = Math.Max(Widest, Radius)
+        Next
+        Dim s As Single = Math.Min((bmpDrawingSurface.Width - 2 * Margin) / Widest, (bmpDrawingSurface.Height - 2 * Margin) / Height)
+        ObjectSize = New Size(CInt(Widest * s) + 2 * Margin, CInt(Height * s) + 2 * Margin)
+        Dim Foot As Single = ObjectSize.Height - Margin
+        G.Clear(Color.White)
+        Dim Outer As New List(Of Point), Inner As New List(Of Point)
+        For Each Part As Single() In Parts
+            Dim Box As New RectangleF(Margin + Part(1) * s, Foot - Part(3) * s, (Part(0) - Part(1)) * s, (Part(3) - Part(2)) * s)
+            G.FillRectangle(Brushes.Wheat, Box)
+            G.DrawRectangle(Pens.Gray, Box.X, Box.Y, Box.Width, Box.Height)
+            Outer.Add(New Point(CInt(Box.Right), CInt(Box.Y + Box.Height / 2)))
+            If Part(2) > 0 Then Inner.Add(New Point(CInt(Box.Left), CInt(Box.Y + Box.Height / 2)))
+        Next
+        Dim Outline As New Pen(Color.SaddleBrown, 3)
+        For Each Curve As List(Of Point) In {Outer, Inner}
+            If SettingsForm.trySmoothingProjectProfileCheckBox.Checked Then
+                Dim Xs() As Integer = CalcMovingAverage(Curve.Select(Function(P) P.X).ToArray, 1)
+                For i As Integer = 0 To Curve.Count - 1
+                    Curve(i) = New Point(Xs(i), Curve(i).Y)
+                Next
+            End If
+            If Curve.Count > 1 Then G.DrawCurve(Outline, Curve.ToArray, Tension)
+        Next
+        G.DrawLine(New Pen(Color.Black) With {.DashStyle = Drawing2D.DashStyle.DashDot}, Margin, Margin, Margin, Foot)
+    End Sub
+    Private Sub ShowProjectDrawingToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ShowProjectDrawingToolStripMenuItem.Click
+        DrawProjectProfile()
+        If DrawError Then Exit Sub
+        PictureBoxSegmentedTerms.Image = bmpDrawingSurface.Clone(New Rectangle(Point.Empty, ObjectSize), bmpDrawingSurface.PixelFormat)
+        PictureBoxSegmentedTerms.Visible = True
+        PictureBoxSegmentedTerms.BringToFront()
+    End Sub
+    Private Sub mnuExportToExcel_Click(sender As System.Object, e As System.EventArgs) Handles mnuExportToExcel.Click
+        Dim xlApp As Object
+        Try
+            xlApp = CreateObject("Excel.Application")
+        Catch ex As Exception
+            AnyErrors("Excel could not be started: " & ex.Message)
+            Exit Sub
+        End Try
+        ExportLabel.Text = "Exporting to Excel..."
+        ExportLabel.Visible = True
+        ExportLabel.Refresh()
+        ' The title goes in the first row, the column headers in the second and the grid's rows below.
+        Dim xlSheet As Object = xlApp.Workbooks.Add().Worksheets(1)
+        xlSheet.Cells(1, 1) = TitleTextBox.Text
+        For ColumnNumber As Integer = 0 To DataGridView1.ColumnCount - 1
+            xlSheet.Cells(2, ColumnNumber + 1) = DataGridView1.Columns(ColumnNumber).HeaderText
+            For RowNumber As Integer = 0 To DataGridView1.RowCount - 1
+                xlSheet.Cells(RowNumber + 3, ColumnNumber + 1) = DataGridView1.Rows(RowNumber).Cells(ColumnNumber).Value
+            Next
+        Next
+        xlApp.Visible = True
+        ExportLabel.Text = "Exported to Excel"
+    End Sub
+    Private Sub mnuExport_Click(sender As System.Object, e As System.EventArgs) Handles mnuExport.Click
+        ExportLabel.Visible = False
+    End Sub
+    Private Sub AddImageContextMenu_Click(sender As System.Object, e As System.EventArgs) Handles AddImageContextMenu1.Click, AddImageContextMenu2.Click
+        Dim Panel As RichPanel = RichPanel1
+        If sender Is AddImageContextMenu2 Then Panel = RichPanel2
+        Dim FileName As String = GetImageDialog()
+        ' Cancel, or a file that is not a picture, changes nothing.
+        If FileName = String.Empty Then Exit Sub
+        Try
+            Panel.BackgroundImage = GetImage(FileName)
+        Catch ex As Exception
+            AnyErrors(FileName & " is not a picture. " & ex.Message)
+            Exit Sub
+        End Try
+        ' The path in Tag is saved with the project.
+        Panel.Tag = FileName
+        Panel.Visible = True
+        Panel.BringToFront()
+        isDirty = True
+    End Sub
+    Private Sub RemoveImageContextMenu_Click(sender As System.Object, e As System.EventArgs) Handles RemoveImageContextMenu1.Click, RemoveImageContextMenu2.Click
+        Dim Panel As RichPanel = RichPanel1
+        If sender Is RemoveImageContextMenu2 Then Panel = RichPanel2
+        Panel.BackgroundImage = Nothing
+        Panel.Tag = "no image"
+        Panel.Visible = False
+        isDirty = True
+    End Sub
+    Private Sub HideImageContextMenu1_Click(sender As System.Object, e As System.EventArgs) Handles HideImageContextMenu1.Click
+        RichPanel1.Visible = False
+    End Sub
+    Private Sub HideImageContextMenu2_Click(sender As System.Object, e As System.EventArgs) Handles HideImageContextMenu2.Click
+        RichPanel2.Visible = False
+    End Sub
+    Private Sub ShowReferenceImage1ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ShowReferenceImage1ToolStripMenuItem.Click
+        ' Odd clicks show the panel, even ones hide it; an empty panel shows to take a picture.
+        ShowReferenceImage1Counter += 1
+        RichPanel1.Visible = Not IsEven(ShowReferenceImage1Counter)
+        RichPanel1.BringToFront()
+    End Sub
+    Private Sub ShowReferenceImage2ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ShowReferenceImage2ToolStripMenuItem.Click
+        ShowReferenceImage2Counter += 1
+        RichPanel2.Visible = Not IsEven(ShowReferenceImage2Counter)
+        RichPanel2.BringToFront()
+    End Sub
+    Private Sub RichPanel_Click(sender As Object, e As System.EventArgs) Handles RichPanel1.Click, RichPanel2.Click
+        CType(sender, RichPanel).BringToFront()
+    End Sub
+    Private Sub RichPanel_Resize(sender As Object, e As System.EventArgs) Handles RichPanel1.Resize, RichPanel2.Resize
+        ' The picture is stretched over the panel, and the size is saved with the project.
+        CType(sender, RichPanel).Invalidate()
+        isDirty = True
+    End Sub
+    Private Sub ShowSegmentTermsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ShowSegmentTermsToolStripMenuItem.Click
+        ' Clearing a project drawing lets the terms picture, the background, show.
+        PictureBoxSegmentedTerms.Image = Nothing
+        PictureBoxSegmentedTerms.Visible = True
+        PictureBoxSegmentedTerms.BringToFront()
+    End Sub
+    Private Sub PictureBoxSegmentedTerms_Click(sender As Object, e As System.EventArgs) Handles PictureBoxSegmentedTerms.Click
+        PictureBoxSegmentedTerms.Visible = False
+    End Sub
+    Private Sub QuickHelpRichLabel_Click(sender As Object, e As System.EventArgs) Handles QuickHelpRichLabel.Click
+        QuickHelpRichLabel.Visible = False
+    End Sub
+    Private Sub LabelCreator_Click(sender As Object, e As System.EventArgs) Handles LabelCreator.Click, PathLabel.Click
+        ' The two labels share one spot; a click on one shows the other.
+        LabelCreator.Visible = Not LabelCreator.Visible
+        PathLabel.Visible = Not LabelCreator.Visible
+    End Sub
+    Private Sub JdCalculator1_Click(sender As Object, e As System.EventArgs) Handles JdCalculator1.Click
+        JdCalculator1.BringToFront()
+    End Sub
+    Private Sub ToolStripButtonCalculator_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonCalculator.Click
+        JdCalculator1.Visible = Not JdCalculator1.Visible
+        JdCalculator1.BringToFront()
+    End Sub
+    Private Sub ToolStripButtonSettings_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonSettings.Click
+        SettingsForm.ShowDialog()
+    End Sub
+    Private Sub ToolStripButtonClose_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonClose.Click
+        mnuExit.PerformClick()
+    End Sub
+    Private Sub ToolStripButtonIcon_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonIcon.Click
+        Dim FileName As String = GetImageDialog()
+        If FileName = String.Empty Then Exit Sub
+        Try
+            Me.ToolStripButtonIcon.Image = GetImage(FileName)
+            ' Load reads the icon from the startup Projects folder at the next start.
+            File.Copy(FileName, Application.StartupPath + "\Projects\icon.png", True)
+        Catch ex As Exception
+            AnyErrors(ex.Message)
+        End Try
+    End Sub
+    Private Sub mnuAbout_Click(sender As System.Object, e As System.EventArgs) Handles mnuAbout.Click
+        AboutBox1.ShowDialog()
+    End Sub
+    Private Sub mnuDocumentation_Click(sender As System.Object, e As System.EventArgs) Handles mnuDocumentation.Click
+        ' The build copies the README beside the program; the desktop's opener shows it.
+        Try
+            Process.Start(Path.Combine(Application.StartupPath, "README.md"))
+        Catch ex As Exception
+            AnyErrors("The documentation could not be opened: " & ex.Message)
+        End Try
     End Sub
 End Class

@@ -96,7 +96,7 @@ Partial Public Class SegmentedTurningForm
         ' The icon is checked before the last project can change InitDir, so it always comes from
         ' the startup Projects folder.
         If File.Exists(InitDir + "icon.png") Then
-            Me.ToolStripButtonIcon.Image = Image.FromFile(InitDir + "icon.png")
+            Me.ToolStripButtonIcon.Image = GetImage(InitDir + "icon.png")
         End If
         With Me.DataGridView1.DefaultCellStyle
             .Font = New Font("Tahoma", 11, FontStyle.Regular)
