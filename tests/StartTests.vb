@@ -6,9 +6,9 @@ Public Class StartTests
         Ui.Run(Sub()
                    Dim F = Ui.Main
                    Assert.True(F.Visible)
-                   Assert.Equal(6, F.DataGridView1.RowCount)
-                   Assert.StartsWith("Base", Ui.Cell(0, 0))
-                   Assert.Equal({"1", "2", "3", "4", "5"}, Enumerable.Range(1, 5).Select(Function(R) Ui.Cell(R, 0)))
+                   Assert.Equal(6, Ui.App.StartRows.Count)
+                   Assert.StartsWith("Base", Ui.App.StartRows(0))
+                   Assert.Equal({"1", "2", "3", "4", "5"}, Ui.App.StartRows.Skip(1))
                    Assert.Equal({"&File", "&View", "&Tools", "&Export", "&Help"}, F.MenuStrip1.Items.Cast(Of ToolStripItem).Select(Function(I) I.Text))
                End Sub)
     End Sub

@@ -16,7 +16,7 @@ Public Module Ui
     Private WithEvents DialogTimer As System.Windows.Forms.Timer
     Private ReadOnly Handlers As New List(Of Func(Of Form, Boolean))
     Private ReadOnly Seen As New HashSet(Of Form)
-    Private App As TestApplication
+    Friend App As TestApplication
     Public ReadOnly Messages As New List(Of String)
 
     Public Sub Run(ByVal A As Action)
@@ -135,11 +135,14 @@ Friend Class TestApplication
     Inherits Segmented_Turning_Helper.My.MyApplication
 
     Friend ReadOnly Form As SegmentedTurningForm
+    ''' <summary>The first cell of each row, as Load left the grid.</summary>
+    Friend ReadOnly StartRows As List(Of String)
 
     Sub New()
         OnCreateMainForm()
         Form = CType(MainForm, SegmentedTurningForm)
         Form.Show()
         Application.DoEvents()
+        StartRows = Form.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells(0).Value)).ToList
     End Sub
 End Class
