@@ -776,11 +776,30 @@ Partial Public Class SegmentedTurningForm
         StockList.Clear()
     End Sub
     ''' <summary>
-    ''' Prints an index wheel, a regular figure or a grid while one is chosen, else the project: the
+    ''' Mono's printer places text at 100/72 of its coordinates, while shapes and pictures land
+    ''' right, so each page is drawn on a bitmap, three pixels to the hundredth of an inch that the
+    ''' page counts in, and the bitmap printed over the page.
+    ''' </summary>
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ' Mono leaves PageBounds unturned in landscape; the margins give the page's size.
+        Dim PageSize As New Size(e.MarginBounds.Right + e.PageSettings.Margins.Right, e.MarginBounds.Bottom + e.PageSettings.Margins.Bottom)
+        Dim Page As New Bitmap(PageSize.Width * 3, PageSize.Height * 3, Imaging.PixelFormat.Format24bppRgb)
+        Page.SetResolution(100, 100)
+        Dim PageGraphics As Graphics = Graphics.FromImage(Page)
+        PageGraphics.Clear(Color.White)
+        PageGraphics.ScaleTransform(3, 3)
+        PageGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        Dim PageArgs As New System.Drawing.Printing.PrintPageEventArgs(PageGraphics, e.MarginBounds, New Rectangle(Point.Empty, PageSize), e.PageSettings)
+        DrawPage(PageArgs)
+        e.HasMorePages = PageArgs.HasMorePages
+        e.Graphics.DrawImage(Page, 0, 0, PageSize.Width, PageSize.Height)
+    End Sub
+    ''' <summary>
+    ''' Draws an index wheel, a regular figure or a grid while one is chosen, else the project: the
     ''' header on every page, then the table, the profile, the stock list and the pictures, each
     ''' going on to the next page when the room left is short.
     ''' </summary>
-    Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+    Private Sub DrawPage(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
         Dim M As Rectangle = e.MarginBounds
         If IndexWheelSegments > 0 Then
             Dim Side As Integer = Math.Min(M.Width, M.Height)
@@ -816,7 +835,7 @@ Partial Public Class SegmentedTurningForm
         Dim Top As Single = y
         If Not PrintTableFlag Then
             ' The columns keep the grid's proportions across the page.
-            Dim Scale As Single = M.Width / DataGridView1.Columns.GetColumnsWidth(DataGridViewElementStates.None)
+            Dim Scale As Single = M.Width / DataGridView1.Columns.Cast(Of DataGridViewColumn).Sum(Function(C) C.Width)
             PrintRow(e.Graphics, DataGridView1.Columns.Cast(Of DataGridViewColumn).Select(Function(C) C.HeaderText).ToArray, _
                      M.Left, y, LineHeight, Scale, Color.Gainsboro, TextFont)
             y += LineHeight
@@ -843,8 +862,8 @@ Partial Public Class SegmentedTurningForm
             DrawProjectProfile()
             If Not DrawError Then
                 Dim k As Single = Math.Min((M.Bottom - y) / ObjectSize.Height, M.Width / ObjectSize.Width)
-                e.Graphics.DrawImage(bmpDrawingSurface, New RectangleF(M.Left, y, ObjectSize.Width * k, ObjectSize.Height * k), _
-                                     New RectangleF(0, 0, ObjectSize.Width, ObjectSize.Height), GraphicsUnit.Pixel)
+                e.Graphics.DrawImage(bmpDrawingSurface.Clone(New Rectangle(Point.Empty, ObjectSize), bmpDrawingSurface.PixelFormat), _
+                                     M.Left, y, ObjectSize.Width * k, ObjectSize.Height * k)
                 y += ObjectSize.Height * k + LineHeight
             End If
             DrawImageProfileFlag = True
@@ -900,9 +919,10 @@ Partial Public Class SegmentedTurningForm
     Private Sub PrintPanel(ByVal P As Panel, ByVal Area As Size, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal Paint As PaintEventHandler)
         Dim OldSize As Size = P.Size
         P.Size = Area
+        Dim State As Drawing2D.GraphicsState = e.Graphics.Save()
         e.Graphics.TranslateTransform(e.MarginBounds.Left, e.MarginBounds.Top)
         Paint(P, New PaintEventArgs(e.Graphics, New Rectangle(Point.Empty, Area)))
-        e.Graphics.ResetTransform()
+        e.Graphics.Restore(State)
         P.Size = OldSize
     End Sub
     ''' <summary>
