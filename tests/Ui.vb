@@ -88,6 +88,8 @@ Public Module Ui
         For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
             If Seen.Contains(F) OrElse Not F.Visible OrElse F Is App?.Form Then Continue For
             Seen.Add(F)
+            Dim Shown As Form = F
+            AddHandler F.VisibleChanged, Sub() If Not Shown.Visible Then Seen.Remove(Shown)
             Dim IsMessage As Boolean = F.GetType.Name = "MessageBoxForm"
             If IsMessage Then Messages.Add(CStr(F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)))
             Dim Taken As Func(Of Form, Boolean) = Handlers.FirstOrDefault(Function(H) H(F))
@@ -97,7 +99,6 @@ Public Module Ui
                 F.DialogResult = DialogResult.No
             End If
         Next
-        Seen.RemoveWhere(Function(F) Not F.Visible)
     End Sub
 
     ''' <summary>File > New with the number of rings and the base, the save question answered No.</summary>
@@ -121,12 +122,20 @@ Public Module Ui
         End With
     End Sub
 
+    ''' <summary>Raises the control's Click as a mouse click does.</summary>
+    Public Sub Click(ByVal C As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
+    End Sub
+
     Public Function Cell(ByVal Row As Integer, ByVal Column As Integer) As String
         Return CStr(Main.DataGridView1.Rows(Row).Cells(Column).Value)
     End Function
 
+    ''' <summary>A new file name in a folder of the tests' own, which the file dialogs list quickly.</summary>
     Public Function TempFile(ByVal Extension As String) As String
-        Return Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N") & Extension)
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "SegmentedTurningTests")
+        Directory.CreateDirectory(Folder)
+        Return Path.Combine(Folder, Guid.NewGuid.ToString("N") & Extension)
     End Function
 End Module
 

@@ -1,0 +1,156 @@
+Imports Segmented_Turning_Helper
+
+Public Class PictureTests
+    Private Function Picture() As String
+        Dim FileName As String = Ui.TempFile(".png")
+        Dim B As New Bitmap(40, 30)
+        Graphics.FromImage(B).Clear(Color.Green)
+        B.Save(FileName, Imaging.ImageFormat.Png)
+        Return FileName
+    End Function
+
+    <Fact>
+    Public Sub PicturesAreSavedWithTheirSizesAndRemoved()
+        Dim Project As String = Ui.TempFile(".seg")
+        Ui.Run(Sub()
+                   Dim F = Ui.Main
+                   Ui.NewProject(2)
+                   Dim First As String = Picture(), Second As String = Picture()
+                   Ui.OnDialog(Ui.Answer(First, "Open"))
+                   F.AddImageContextMenu1.PerformClick()
+                   Ui.OnDialog(Ui.Answer(Second, "Open"))
+                   F.AddImageContextMenu2.PerformClick()
+                   Assert.True(F.RichPanel1.Visible AndAlso F.RichPanel2.Visible)
+                   F.RichPanel1.Size = New Size(220, 160)
+                   F.RichPanel2.Size = New Size(180, 250)
+                   Ui.OnDialog(Ui.Answer(Project, "Save"))
+                   F.mnuSaveAs.PerformClick()
+                   Ui.NewProject(1)
+                   Assert.Equal("no image", F.RichPanel1.Tag)
+                   Ui.OnDialog(Ui.Answer(Project, "Open"))
+                   F.mnuOpen.PerformClick()
+                   Assert.Equal({First, Second}, {F.RichPanel1.Tag, F.RichPanel2.Tag})
+                   Assert.Equal({New Size(220, 160), New Size(180, 250)}, {F.RichPanel1.Size, F.RichPanel2.Size})
+                   Assert.NotNull(F.RichPanel2.BackgroundImage)
+                   F.RemoveImageContextMenu1.PerformClick()
+                   Assert.Null(F.RichPanel1.BackgroundImage)
+                   F.mnuSave.PerformClick()
+                   Assert.DoesNotContain(First, File.ReadAllText(Project))
+                   Assert.Contains("image=" & Second & "~180,250", File.ReadAllText(Project))
+                   ' Cancel, or a file that is not a picture, changes nothing.
+                   Dim NotAPicture As String = Ui.TempFile(".txt")
+                   File.WriteAllText(NotAPicture, "text")
+                   Ui.OnDialog(Ui.Answer(NotAPicture, "Open"))
+                   F.AddImageContextMenu1.PerformClick()
+                   Ui.OnDialog(Ui.Answer(Nothing, "Cancel"))
+                   F.AddImageContextMenu1.PerformClick()
+                   Assert.Equal("no image", F.RichPanel1.Tag)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PanelsHelpTermsAndLabelsShowAndHide()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main
+                   Dim Shown As Boolean = F.RichPanel1.Visible
+                   F.ShowReferenceImage1ToolStripMenuItem.PerformClick()
+                   Assert.NotEqual(Shown, F.RichPanel1.Visible)
+                   F.ShowReferenceImage1ToolStripMenuItem.PerformClick()
+                   Assert.Equal(Shown, F.RichPanel1.Visible)
+                   F.RichPanel2.Visible = True
+                   F.HideImageContextMenu2.PerformClick()
+                   Assert.False(F.RichPanel2.Visible)
+                   F.GetType.GetMethod("DataGridView1_CellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F,
+                       {F.DataGridView1, New DataGridViewCellMouseEventArgs(1, 1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
+                   Assert.True(F.QuickHelpRichLabel.Visible)
+                   Ui.Click(F.QuickHelpRichLabel)
+                   Assert.False(F.QuickHelpRichLabel.Visible)
+                   F.ShowSegmentTermsToolStripMenuItem.PerformClick()
+                   Assert.True(F.PictureBoxSegmentedTerms.Visible)
+                   Ui.Click(F.PictureBoxSegmentedTerms)
+                   Assert.False(F.PictureBoxSegmentedTerms.Visible)
+                   ' The creator and path labels share a spot and swap on a click.
+                   F.LabelCreator.Visible = True
+                   F.PathLabel.Visible = False
+                   Ui.Click(F.LabelCreator)
+                   Assert.True(F.PathLabel.Visible And Not F.LabelCreator.Visible)
+                   Assert.Equal(F.LabelCreator.Location, F.PathLabel.Location)
+                   Ui.Click(F.PathLabel)
+                   Assert.True(F.LabelCreator.Visible And Not F.PathLabel.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CalculatorShowsHidesAndEvaluates()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main
+                   Dim Shown As Boolean = F.JdCalculator1.Visible
+                   F.ToolStripButtonCalculator.PerformClick()
+                   Assert.NotEqual(Shown, F.JdCalculator1.Visible)
+                   F.ToolStripButtonCalculator.PerformClick()
+                   Assert.Equal(Shown, F.JdCalculator1.Visible)
+                   Assert.Equal("14", F.JdCalculator1.EvaluateExpression("2*(3+4)", False))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsCreatorShowsAndIsKept()
+        Ui.Run(Sub()
+                   Ui.OnDialog(Ui.OnForm(Of SettingsForm)(Sub(S)
+                                                              S.TextBoxCreator.Text = "Alex"
+                                                              S.ButtonOK.PerformClick()
+                                                          End Sub))
+                   Ui.Main.ToolStripButtonSettings.PerformClick()
+                   Assert.Equal("Alex", Ui.Main.LabelCreator.Text)
+                   Segmented_Turning_Helper.My.MySettings.Default.Reload()
+                   Assert.Equal("Alex", Segmented_Turning_Helper.My.MySettings.Default.Creator)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub IconIsKeptForTheNextStart()
+        Dim Icon As String = Path.Combine(Application.StartupPath, "Projects", "icon.png")
+        Ui.Run(Sub()
+                   File.Delete(Icon)
+                   Ui.OnDialog(Ui.Answer(Picture(), "Open"))
+                   Ui.Main.ToolStripButtonIcon.PerformClick()
+                   Assert.NotNull(Ui.Main.ToolStripButtonIcon.Image)
+                   Assert.Equal(New Size(40, 30), GetImage(Icon).Size)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HelpMenuOpensAboutAndSaysWhyDocumentationCannotOpen()
+        Ui.Run(Sub()
+                   Dim Opened As Boolean = False
+                   Ui.OnDialog(Ui.OnForm(Of AboutBox1)(Sub(A)
+                                                            Opened = True
+                                                            A.OKButton.PerformClick()
+                                                        End Sub))
+                   Ui.Main.mnuAbout.PerformClick()
+                   Assert.True(Opened)
+                   Dim Path As String = Environment.GetEnvironmentVariable("PATH")
+                   Environment.SetEnvironmentVariable("PATH", "/nonexistent")
+                   Try
+                       Ui.Main.mnuDocumentation.PerformClick()
+                   Finally
+                       Environment.SetEnvironmentVariable("PATH", Path)
+                   End Try
+                   Assert.StartsWith("The documentation could not be opened: ", Ui.Messages.Single)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CloseButtonAsksAboutUnsavedWork()
+        Ui.Run(Sub()
+                   Ui.NewProject(1)
+                   Ui.OnDialog(Function(M)
+                                   M.DialogResult = DialogResult.Cancel
+                                   Return True
+                               End Function)
+                   Ui.Main.ToolStripButtonClose.PerformClick()
+                   Assert.True(Ui.Main.Visible)
+                   Assert.StartsWith("The data in the project has changed", Ui.Messages.Last)
+               End Sub)
+    End Sub
+End Class
