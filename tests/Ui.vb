@@ -18,6 +18,7 @@ Public Module Ui
     Private ReadOnly Seen As New HashSet(Of Form)
     Friend App As TestApplication
     Public ReadOnly Messages As New List(Of String)
+    Private TempFolderMade As Boolean
 
     Public Sub Run(ByVal A As Action)
         If Worker Is Nothing Then
@@ -70,6 +71,12 @@ Public Module Ui
                    Dim Box = F.Controls.Cast(Of Control).FirstOrDefault(Function(C) TypeOf C Is TextBox OrElse
                        (TypeOf C Is ComboBox AndAlso CType(C, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
                    If Value IsNot Nothing Then Box.Text = Value
+                   ' Mono's file dialog deadlocks when it closes while still making its thumbnails.
+                   Dim Settled As Date = Now.AddMilliseconds(300)
+                   Do While Now < Settled
+                       Application.DoEvents()
+                       Thread.Sleep(10)
+                   Loop
                    Button.PerformClick()
                    Return True
                End Function
@@ -90,6 +97,7 @@ Public Module Ui
             Seen.Add(F)
             Dim Shown As Form = F
             AddHandler F.VisibleChanged, Sub() If Not Shown.Visible Then Seen.Remove(Shown)
+            AddHandler F.FormClosed, Sub() Seen.Remove(Shown)
             Dim IsMessage As Boolean = F.GetType.Name = "MessageBoxForm"
             If IsMessage Then Messages.Add(CStr(F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)))
             Dim Taken As Func(Of Form, Boolean) = Handlers.FirstOrDefault(Function(H) H(F))
@@ -134,6 +142,8 @@ Public Module Ui
     ''' <summary>A new file name in a folder of the tests' own, which the file dialogs list quickly.</summary>
     Public Function TempFile(ByVal Extension As String) As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "SegmentedTurningTests")
+        If Not TempFolderMade AndAlso Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        TempFolderMade = True
         Directory.CreateDirectory(Folder)
         Return Path.Combine(Folder, Guid.NewGuid.ToString("N") & Extension)
     End Function
