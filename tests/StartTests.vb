@@ -60,7 +60,8 @@ Public Class ProjectTests
                    Ui.Main.TitleTextBox.Text = "Walnut bowl"
                    Ui.Type(1, 1, "walnut")
                    Ui.Type(1, 2, "12")
-                   Ui.Type(2, 6, "80")
+                   Ui.Type(1, 6, "80")
+                   Ui.Main.mnuCalculateLength.PerformClick()
                    Ui.OnDialog(Ui.Answer(FileName, "Save"))
                    Ui.Main.mnuSave.PerformClick()
                    Assert.True(File.Exists(FileName))
@@ -71,7 +72,7 @@ Public Class ProjectTests
                    Assert.Equal("Walnut bowl", Ui.Main.TitleTextBox.Text)
                    Assert.Equal(Saved, Ui.Main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(R) String.Join(",", R.Cells.Cast(Of DataGridViewCell).Select(Function(C) CStr(C.Value)))).ToList)
                    Assert.Equal("walnut", Ui.Cell(1, 1))
-                   Assert.Equal("15.00", Ui.Cell(1, 3))
+                   Assert.Equal({"15.00", "42.87", "514"}, {Ui.Cell(1, 3), Ui.Cell(1, 7), Ui.Cell(1, 9)})
                End Sub)
     End Sub
 
