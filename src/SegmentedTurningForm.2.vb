@@ -792,7 +792,11 @@ Partial Public Class SegmentedTurningForm
         Dim PageArgs As New System.Drawing.Printing.PrintPageEventArgs(PageGraphics, e.MarginBounds, New Rectangle(Point.Empty, PageSize), e.PageSettings)
         DrawPage(PageArgs)
         e.HasMorePages = PageArgs.HasMorePages
-        e.Graphics.DrawImage(Page, 0, 0, PageSize.Width, PageSize.Height)
+        ' Mono's preview keeps a landscape page in a portrait frame, so there the page shrinks to fit.
+        Dim Frame As RectangleF = e.Graphics.VisibleClipBounds
+        Dim Fit As Single = 1
+        If Frame.Width > 0 Then Fit = Math.Min(1, Math.Min(Frame.Width / PageSize.Width, Frame.Height / PageSize.Height))
+        e.Graphics.DrawImage(Page, 0, 0, PageSize.Width * Fit, PageSize.Height * Fit)
     End Sub
     ''' <summary>
     ''' Draws an index wheel, a regular figure or a grid while one is chosen, else the project: the

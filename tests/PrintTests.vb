@@ -2,14 +2,19 @@ Imports System.Drawing.Printing
 Imports Segmented_Turning_Helper
 
 Public Class PrintTests
-    ''' <summary>Runs Act, which prints through PrintDocument1, and returns the pages it drew.</summary>
+    ''' <summary>
+    ''' Runs Act, which prints through PrintDocument1, and returns the pages it drew, one pixel to the
+    ''' hundredth of an inch. Mono's preview shrinks a landscape page, so the page is upright here.
+    ''' </summary>
     Private Function Pages(ByVal Act As Action) As Bitmap()
         Dim Controller As New PreviewPrintController
         Ui.Main.PrintDocument1.PrintController = Controller
+        Ui.Main.PrintDocument1.DefaultPageSettings.Landscape = False
         Try
             Act()
         Finally
             Ui.Main.PrintDocument1.PrintController = Nothing
+            Ui.Main.PrintDocument1.DefaultPageSettings.Landscape = True
         End Try
         Return Controller.GetPreviewPageInfo.Select(Function(P) New Bitmap(P.Image)).ToArray
     End Function
