@@ -26,7 +26,7 @@ Public Class MoveAndResizeVBcontrol
         MouseDownFlag = True
         Edges = GetEdges(C, e.X, e.Y)
         If Edges = AnchorStyles.None Then C.Cursor = Cursors.SizeAll
-        InitialMouse = Control.MousePosition
+        InitialMouse = C.PointToScreen(e.Location)
         InitialBounds = C.Bounds
     End Sub
 
@@ -41,8 +41,8 @@ Public Class MoveAndResizeVBcontrol
             C.Cursor = GetCursor(GetEdges(C, e.X, e.Y))
             Exit Sub
         End If
-        Dim diffX As Integer = Control.MousePosition.X - InitialMouse.X
-        Dim diffY As Integer = Control.MousePosition.Y - InitialMouse.Y
+        Dim diffX As Integer = C.PointToScreen(e.Location).X - InitialMouse.X
+        Dim diffY As Integer = C.PointToScreen(e.Location).Y - InitialMouse.Y
         Dim R As Rectangle = InitialBounds
         If Edges = AnchorStyles.None Then
             R.Offset(diffX, diffY)

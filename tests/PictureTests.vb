@@ -94,6 +94,31 @@ Public Class PictureTests
     End Sub
 
     <Fact>
+    Public Sub MouseMovesAndResizesCalculatorAndQuickHelp()
+        Ui.Run(Sub()
+                   Dim Drag = Sub(C As Control, From As Point, [To] As Point)
+                                  For Each Handler In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+                                      Dim At As Point = If(Handler = "OnMouseDown", From, [To])
+                                      GetType(Control).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C,
+                                          {New MouseEventArgs(MouseButtons.Left, 1, At.X, At.Y, 0)})
+                                  Next
+                              End Sub
+                   Dim Calculator = Ui.Main.JdCalculator1
+                   Calculator.Visible = True
+                   Calculator.Bounds = New Rectangle(600, 300, 270, 170)
+                   ' The middle moves it; the bottom right corner resizes it.
+                   Drag(Calculator, New Point(135, 85), New Point(165, 105))
+                   Assert.Equal(New Rectangle(630, 320, 270, 170), Calculator.Bounds)
+                   Drag(Calculator, New Point(268, 168), New Point(298, 178))
+                   Assert.Equal(New Rectangle(630, 320, 300, 180), Calculator.Bounds)
+                   Dim Help = Ui.Main.QuickHelpRichLabel
+                   Help.Bounds = New Rectangle(100, 200, 600, 170)
+                   Drag(Help, New Point(2, 80), New Point(-48, 80))
+                   Assert.Equal(New Rectangle(50, 200, 650, 170), Help.Bounds)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SettingsCreatorShowsAndIsKept()
         Ui.Run(Sub()
                    Ui.OnDialog(Ui.OnForm(Of SettingsForm)(Sub(S)
