@@ -783,20 +783,22 @@ Partial Public Class SegmentedTurningForm
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Mono leaves PageBounds unturned in landscape; the margins give the page's size.
         Dim PageSize As New Size(e.MarginBounds.Right + e.PageSettings.Margins.Right, e.MarginBounds.Bottom + e.PageSettings.Margins.Bottom)
-        Dim Page As New Bitmap(PageSize.Width * 3, PageSize.Height * 3, Imaging.PixelFormat.Format24bppRgb)
-        Page.SetResolution(100, 100)
-        Dim PageGraphics As Graphics = Graphics.FromImage(Page)
-        PageGraphics.Clear(Color.White)
-        PageGraphics.ScaleTransform(3, 3)
-        PageGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-        Dim PageArgs As New System.Drawing.Printing.PrintPageEventArgs(PageGraphics, e.MarginBounds, New Rectangle(Point.Empty, PageSize), e.PageSettings)
-        DrawPage(PageArgs)
-        e.HasMorePages = PageArgs.HasMorePages
-        ' Mono's preview keeps a landscape page in a portrait frame, so there the page shrinks to fit.
-        Dim Frame As RectangleF = e.Graphics.VisibleClipBounds
-        Dim Fit As Single = 1
-        If Frame.Width > 0 Then Fit = Math.Min(1, Math.Min(Frame.Width / PageSize.Width, Frame.Height / PageSize.Height))
-        e.Graphics.DrawImage(Page, 0, 0, PageSize.Width * Fit, PageSize.Height * Fit)
+        Using Page As New Bitmap(PageSize.Width * 3, PageSize.Height * 3, Imaging.PixelFormat.Format24bppRgb)
+            Page.SetResolution(100, 100)
+            Using PageGraphics As Graphics = Graphics.FromImage(Page)
+                PageGraphics.Clear(Color.White)
+                PageGraphics.ScaleTransform(3, 3)
+                PageGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+                Dim PageArgs As New System.Drawing.Printing.PrintPageEventArgs(PageGraphics, e.MarginBounds, New Rectangle(Point.Empty, PageSize), e.PageSettings)
+                DrawPage(PageArgs)
+                e.HasMorePages = PageArgs.HasMorePages
+            End Using
+            ' Mono's preview keeps a landscape page in a portrait frame, so there the page shrinks to fit.
+            Dim Frame As RectangleF = e.Graphics.VisibleClipBounds
+            Dim Fit As Single = 1
+            If Frame.Width > 0 Then Fit = Math.Min(1, Math.Min(Frame.Width / PageSize.Width, Frame.Height / PageSize.Height))
+            e.Graphics.DrawImage(Page, 0, 0, PageSize.Width * Fit, PageSize.Height * Fit)
+        End Using
     End Sub
     ''' <summary>
     ''' Draws an index wheel, a regular figure or a grid while one is chosen, else the project: the
@@ -866,8 +868,8 @@ Partial Public Class SegmentedTurningForm
             DrawProjectProfile()
             If Not DrawError Then
                 Dim k As Single = Math.Min((M.Bottom - y) / ObjectSize.Height, M.Width / ObjectSize.Width)
-                e.Graphics.DrawImage(bmpDrawingSurface.Clone(New Rectangle(Point.Empty, ObjectSize), bmpDrawingSurface.PixelFormat), _
-                                     M.Left, y, ObjectSize.Width * k, ObjectSize.Height * k)
+                e.Graphics.DrawImage(bmpDrawingSurface, New RectangleF(M.Left, y, ObjectSize.Width * k, ObjectSize.Height * k), _
+                                     New RectangleF(0, 0, ObjectSize.Width, ObjectSize.Height), GraphicsUnit.Pixel)
                 y += ObjectSize.Height * k + LineHeight
             End If
             DrawImageProfileFlag = True
