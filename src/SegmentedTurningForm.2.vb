@@ -733,7 +733,12 @@ Partial Public Class SegmentedTurningForm
         If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then PrintDocument1.Print()
     End Sub
     Private Sub mnuPrintPreview_Click(sender As System.Object, e As System.EventArgs) Handles mnuPrintPreview.Click
+        ' Mono's preview draws through a controller that the print dialog has left on the document,
+        ' so to the printer, and leaves its own, into which the next Print would draw; the
+        ' document has the standard one before and after.
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         PrintPreviewDialog1.ShowDialog()
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
     End Sub
     Private Sub mnuIndexWheels_Click(sender As System.Object, e As System.EventArgs) Handles mnuIndexWheels.Click
         IndexWheelsForm.ShowDialog()
@@ -781,15 +786,20 @@ Partial Public Class SegmentedTurningForm
     ''' page counts in, and the bitmap printed over the page.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        ' Mono leaves PageBounds unturned in landscape; the margins give the page's size.
-        Dim PageSize As New Size(e.MarginBounds.Right + e.PageSettings.Margins.Right, e.MarginBounds.Bottom + e.PageSettings.Margins.Bottom)
+        ' Mono leaves PageBounds unturned in landscape and takes the margins off the wrong sides of
+        ' MarginBounds, so the page and its margins come from the page settings.
+        Dim Settings As System.Drawing.Printing.PageSettings = e.PageSettings
+        Dim PageSize As New Size(Settings.PaperSize.Width, Settings.PaperSize.Height)
+        If Settings.Landscape Then PageSize = New Size(PageSize.Height, PageSize.Width)
+        Dim MarginBounds As Rectangle = Rectangle.FromLTRB(Settings.Margins.Left, Settings.Margins.Top, _
+            PageSize.Width - Settings.Margins.Right, PageSize.Height - Settings.Margins.Bottom)
         Using Page As New Bitmap(PageSize.Width * 3, PageSize.Height * 3, Imaging.PixelFormat.Format24bppRgb)
             Page.SetResolution(100, 100)
             Using PageGraphics As Graphics = Graphics.FromImage(Page)
                 PageGraphics.Clear(Color.White)
                 PageGraphics.ScaleTransform(3, 3)
                 PageGraphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-                Dim PageArgs As New System.Drawing.Printing.PrintPageEventArgs(PageGraphics, e.MarginBounds, New Rectangle(Point.Empty, PageSize), e.PageSettings)
+                Dim PageArgs As New System.Drawing.Printing.PrintPageEventArgs(PageGraphics, MarginBounds, New Rectangle(Point.Empty, PageSize), e.PageSettings)
                 DrawPage(PageArgs)
                 e.HasMorePages = PageArgs.HasMorePages
             End Using

@@ -4,16 +4,17 @@ Imports Segmented_Turning_Helper
 Public Class PrintTests
     ''' <summary>
     ''' Runs Act, which prints through PrintDocument1, and returns the pages it drew, one pixel to the
-    ''' hundredth of an inch. Mono's preview shrinks a landscape page, so the page is upright here.
+    ''' hundredth of an inch. Mono's preview shrinks a landscape page, so the page is upright unless
+    ''' asked for.
     ''' </summary>
-    Private Function Pages(ByVal Act As Action) As Bitmap()
+    Private Function Pages(ByVal Act As Action, Optional ByVal Landscape As Boolean = False) As Bitmap()
         Dim Controller As New PreviewPrintController
         Ui.Main.PrintDocument1.PrintController = Controller
-        Ui.Main.PrintDocument1.DefaultPageSettings.Landscape = False
+        Ui.Main.PrintDocument1.DefaultPageSettings.Landscape = Landscape
         Try
             Act()
         Finally
-            Ui.Main.PrintDocument1.PrintController = Nothing
+            Ui.Main.PrintDocument1.PrintController = New StandardPrintController
             Ui.Main.PrintDocument1.DefaultPageSettings.Landscape = True
         End Try
         Return Controller.GetPreviewPageInfo.Select(Function(P) New Bitmap(P.Image)).ToArray
@@ -143,6 +144,73 @@ Public Class PrintTests
                    Finally
                        Margins.Left = Left
                    End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LandscapePageKeepsUnequalMargins()
+        Ui.Run(Sub()
+                   Dim Settings As PageSettings = Ui.Main.PrintDocument1.DefaultPageSettings
+                   Dim Kept As Margins = Settings.Margins
+                   Try
+                       ' 40 mm on the left, 10 mm elsewhere.
+                       Settings.Margins = New Margins(157, 39, 39, 39)
+                       Ui.OnDialog(Ui.Answer("10", "OK"))
+                       Ui.OnDialog(Ui.Answer("50", "OK"))
+                       Dim Page As Bitmap = Pages(Sub() Ui.Main.GridToolStripButton.PerformClick(), True).Single
+                       ' The grid fills the margins of the landscape sheet, shrunk into the preview's frame.
+                       Dim Sheet As New Size(Settings.PaperSize.Height, Settings.PaperSize.Width)
+                       Dim Fit As Double = Page.Width / Sheet.Width
+                       Dim Grid As Rectangle = Ink(Page)
+                       Assert.InRange(Grid.Left, 157 * Fit - 2, 157 * Fit + 2)
+                       Assert.InRange(Grid.Right, (Sheet.Width - 39) * Fit - 2, (Sheet.Width - 39) * Fit + 2)
+                       Assert.InRange(Grid.Top, 39 * Fit - 2, 39 * Fit + 2)
+                       Assert.InRange(Grid.Bottom, (Sheet.Height - 39) * Fit - 2, (Sheet.Height - 39) * Fit + 2)
+                   Finally
+                       Settings.Margins = Kept
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrintAndPreviewTakeTurns()
+        Dim Folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim Printed = Function() If(Directory.Exists(Folder), Directory.GetFiles(Folder, "*.pdf").Length, 0)
+        Dim Queued = Function() Process.Start(New ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd
+        Ui.Run(Sub()
+                   Ui.NewProject(1)
+                   Dim Before As Integer = Printed()
+                   Dim Drawn As Integer = 0
+                   Dim Count As PrintEventHandler = Sub() Drawn += 1
+                   AddHandler Ui.Main.PrintDocument1.EndPrint, Count
+                   Try
+                       For Turn As Integer = 1 To 2
+                           ' The preview closes once it has drawn the project, on a timer of its own, so that a
+                           ' message box it shows meanwhile is answered.
+                           Ui.OnDialog(Ui.OnForm(Of PrintPreviewDialog)(Sub(P)
+                                                                             Dim Was As Integer = Drawn
+                                                                             Dim Until As Date = Now.AddSeconds(10)
+                                                                             Dim Wait As New Timer With {.Interval = 50, .Enabled = True}
+                                                                             AddHandler Wait.Tick, Sub()
+                                                                                                       If Drawn = Was AndAlso Now < Until Then Exit Sub
+                                                                                                       Wait.Dispose()
+                                                                                                       P.Close()
+                                                                                                   End Sub
+                                                                         End Sub))
+                           Ui.Main.mnuPrintPreview.PerformClick()
+                           Ui.OnDialog(Ui.Answer(Nothing, "OK"))
+                           Ui.Main.mnuPrint.PerformClick()
+                       Next
+                   Finally
+                       RemoveHandler Ui.Main.PrintDocument1.EndPrint, Count
+                   End Try
+                   Assert.Equal(4, Drawn)
+                   ' Each print, and no preview, reaches the printer: a PDF each, once CUPS has no job left.
+                   Dim Patience As Date = Now.AddSeconds(60)
+                   Do While Queued() <> "" AndAlso Now < Patience
+                       Threading.Thread.Sleep(200)
+                   Loop
+                   Assert.Equal(Before + 2, Printed())
                End Sub)
     End Sub
 End Class
