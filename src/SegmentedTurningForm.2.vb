@@ -534,6 +534,7 @@ Partial Public Class SegmentedTurningForm
         ' A right-click on any cell shows the entry help at a fixed place on the form.
         If e.Button = Windows.Forms.MouseButtons.Right Then
             QuickHelpRichLabel.Visible = True
+            QuickHelpRichLabel.BringToFront()
             QuickHelpRichLabel.Location = New Point(100, 200)
             QuickHelpRichLabel.Size = New Size(600, 170)
             QuickHelpRichLabel.Text = "Enter value of base as; 'Base Diameter x Height mm' eg. Base 120x20 mm" & _
@@ -555,6 +556,8 @@ Partial Public Class SegmentedTurningForm
     End Sub
     Private Sub DataGridView1_CellContentClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         DataGridView1.BringToFront()
+        ' Mono raises this on a right click too, after CellMouseDown has shown the help.
+        If QuickHelpRichLabel.Visible Then QuickHelpRichLabel.BringToFront()
     End Sub
     Function RepairBaseValue(ByVal base As String) As String
         ' Only the letter x and digits survive, wrapped as "Base ...mm". For example, " base 120 x
@@ -650,6 +653,8 @@ Partial Public Class SegmentedTurningForm
             ' Row 0 is the base, so each ring's row number is its ring number.
             If RowNumbersFlag Then Row.HeaderCell.Value = Row.Index.ToString Else Row.HeaderCell.Value = Nothing
         Next
+        ' Mono does not repaint a row header when its value changes.
+        DataGridView1.Invalidate()
     End Sub
     Private Sub ToolStripButtonCalculate_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButtonCalculate.Click
         mnuCalculateLength.PerformClick()

@@ -83,11 +83,28 @@ Public Class CalculationTests
     <Fact>
     Public Sub LineNumbersShowAndGo()
         Ui.Run(Sub()
+                   Dim Grid = Ui.Main.DataGridView1
                    Ui.NewProject(2)
+                   Grid.BringToFront()
+                   ' The dark pixels on the screen in ring 2's row header, once the grid has painted.
+                   Dim OnScreen = Function() As Integer
+                                      Dim Settled As Date = Now.AddMilliseconds(300)
+                                      Do While Now < Settled
+                                          Application.DoEvents()
+                                          Threading.Thread.Sleep(10)
+                                      Loop
+                                      Dim Header As Rectangle = Grid.RectangleToScreen(Grid.GetCellDisplayRectangle(-1, 2, False))
+                                      Dim Shot As New Bitmap(Header.Width, Header.Height)
+                                      Graphics.FromImage(Shot).CopyFromScreen(Header.Location, Point.Empty, Header.Size)
+                                      Return Enumerable.Range(0, Header.Width * Header.Height).Count(Function(i) Shot.GetPixel(i Mod Header.Width, i \ Header.Width).GetBrightness < 0.5)
+                                  End Function
+                   Assert.Equal(0, OnScreen())
                    Ui.Main.LineNumberButton.PerformClick()
-                   Assert.Equal("2", CStr(Ui.Main.DataGridView1.Rows(2).HeaderCell.Value))
+                   Assert.Equal("2", CStr(Grid.Rows(2).HeaderCell.Value))
+                   Assert.True(OnScreen() > 0, "2 shows at once")
                    Ui.Main.LineNumberButton.PerformClick()
-                   Assert.Null(Ui.Main.DataGridView1.Rows(2).HeaderCell.Value)
+                   Assert.Null(Grid.Rows(2).HeaderCell.Value)
+                   Assert.Equal(0, OnScreen())
                End Sub)
     End Sub
 End Class

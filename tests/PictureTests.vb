@@ -60,11 +60,6 @@ Public Class PictureTests
                    F.RichPanel2.Visible = True
                    F.HideImageContextMenu2.PerformClick()
                    Assert.False(F.RichPanel2.Visible)
-                   F.GetType.GetMethod("DataGridView1_CellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F,
-                       {F.DataGridView1, New DataGridViewCellMouseEventArgs(1, 1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))})
-                   Assert.True(F.QuickHelpRichLabel.Visible)
-                   Ui.Click(F.QuickHelpRichLabel)
-                   Assert.False(F.QuickHelpRichLabel.Visible)
                    F.ShowSegmentTermsToolStripMenuItem.PerformClick()
                    Assert.True(F.PictureBoxSegmentedTerms.Visible)
                    Ui.Click(F.PictureBoxSegmentedTerms)
@@ -77,6 +72,34 @@ Public Class PictureTests
                    Assert.Equal(F.LabelCreator.Location, F.PathLabel.Location)
                    Ui.Click(F.PathLabel)
                    Assert.True(F.LabelCreator.Visible And Not F.PathLabel.Visible)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RightClickShowsQuickHelpOverTheGrid()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main, Grid = F.DataGridView1
+                   Ui.NewProject(2)
+                   Ui.Type(1, 5, "20")
+                   Dim Middle = Function(R As Rectangle) New Point(R.X + R.Width \ 2, R.Y + R.Height \ 2)
+                   Dim OnText As Point = Middle(Grid.GetCellDisplayRectangle(5, 1, False))
+                   Dim OnEmpty As Point = Middle(Grid.GetCellDisplayRectangle(4, 2, False))
+                   ' Mono raises CellContentClick from OnMouseClick, for either button, when the text is hit.
+                   Dim Click = Sub(Button As MouseButtons, At As Point)
+                                   For Each Handler In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
+                                       Ui.Mouse(Grid, Handler, Button, At)
+                                   Next
+                               End Sub
+                   For Each At As Point In {OnText, OnEmpty}
+                       ' A left click on a cell's text brings the grid to the front.
+                       Click(MouseButtons.Left, OnText)
+                       Assert.Equal(0, F.Controls.GetChildIndex(Grid))
+                       Click(MouseButtons.Right, At)
+                       Assert.True(F.QuickHelpRichLabel.Visible)
+                       Assert.True(F.Controls.GetChildIndex(F.QuickHelpRichLabel) < F.Controls.GetChildIndex(Grid), "help over the grid")
+                       Ui.Click(F.QuickHelpRichLabel)
+                       Assert.False(F.QuickHelpRichLabel.Visible)
+                   Next
                End Sub)
     End Sub
 
@@ -98,9 +121,7 @@ Public Class PictureTests
         Ui.Run(Sub()
                    Dim Drag = Sub(C As Control, From As Point, [To] As Point)
                                   For Each Handler In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
-                                      Dim At As Point = If(Handler = "OnMouseDown", From, [To])
-                                      GetType(Control).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C,
-                                          {New MouseEventArgs(MouseButtons.Left, 1, At.X, At.Y, 0)})
+                                      Ui.Mouse(C, Handler, MouseButtons.Left, If(Handler = "OnMouseDown", From, [To]))
                                   Next
                               End Sub
                    Dim Calculator = Ui.Main.JdCalculator1

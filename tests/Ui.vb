@@ -135,6 +135,12 @@ Public Module Ui
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Raises the control's mouse event of that name (OnMouseDown, OnMouseClick, ...) as the mouse does.</summary>
+    Public Sub Mouse(ByVal C As Control, ByVal Handler As String, ByVal Button As MouseButtons, ByVal At As Point)
+        GetType(Control).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(C,
+            {New MouseEventArgs(Button, 1, At.X, At.Y, 0)})
+    End Sub
+
     Public Function Cell(ByVal Row As Integer, ByVal Column As Integer) As String
         Return CStr(Main.DataGridView1.Rows(Row).Cells(Column).Value)
     End Function
