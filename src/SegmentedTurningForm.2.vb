@@ -1127,9 +1127,11 @@ Partial Public Class SegmentedTurningForm
         AboutBox1.ShowDialog()
     End Sub
     Private Sub mnuDocumentation_Click(sender As System.Object, e As System.EventArgs) Handles mnuDocumentation.Click
-        ' The build copies the README beside the program; the desktop's opener shows it.
+        ' The build copies the README beside the program; the desktop's opener shows it. Mono's
+        ' Process.Start hands no document to an opener, so there xdg-open is started itself.
+        Dim Readme As String = Path.Combine(Application.StartupPath, "README.md")
         Try
-            Process.Start(Path.Combine(Application.StartupPath, "README.md"))
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & Readme & """") Else Process.Start(Readme)
         Catch ex As Exception
             AnyErrors("The documentation could not be opened: " & ex.Message)
         End Try

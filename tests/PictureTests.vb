@@ -166,7 +166,7 @@ Public Class PictureTests
     End Sub
 
     <Fact>
-    Public Sub HelpMenuOpensAboutAndSaysWhyDocumentationCannotOpen()
+    Public Sub HelpMenuOpensAboutAndDocumentationOrSaysWhyNot()
         Ui.Run(Sub()
                    Dim Opened As Boolean = False
                    Ui.OnDialog(Ui.OnForm(Of AboutBox1)(Sub(A)
@@ -175,13 +175,27 @@ Public Class PictureTests
                                                         End Sub))
                    Ui.Main.mnuAbout.PerformClick()
                    Assert.True(Opened)
-                   Dim Path As String = Environment.GetEnvironmentVariable("PATH")
-                   Environment.SetEnvironmentVariable("PATH", "/nonexistent")
+                   ' An opener that writes down what it is handed.
+                   Dim Opener As String = Ui.TempFile("")
+                   Directory.CreateDirectory(Opener)
+                   Dim Handed As String = Path.Combine(Opener, "handed")
+                   File.WriteAllText(Path.Combine(Opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & Handed & vbLf)
+                   Process.Start("chmod", "+x " & Path.Combine(Opener, "xdg-open")).WaitForExit()
+                   Dim SearchPath As String = Environment.GetEnvironmentVariable("PATH")
                    Try
+                       Environment.SetEnvironmentVariable("PATH", Opener)
+                       Ui.Main.mnuDocumentation.PerformClick()
+                       Environment.SetEnvironmentVariable("PATH", "/nonexistent")
                        Ui.Main.mnuDocumentation.PerformClick()
                    Finally
-                       Environment.SetEnvironmentVariable("PATH", Path)
+                       Environment.SetEnvironmentVariable("PATH", SearchPath)
                    End Try
+                   Dim Until As Date = Now.AddSeconds(10)
+                   Do Until (File.Exists(Handed) AndAlso File.ReadAllText(Handed) <> "") OrElse Now > Until
+                       Threading.Thread.Sleep(50)
+                   Loop
+                   Assert.Equal(Path.Combine(Application.StartupPath, "README.md"), File.ReadAllText(Handed).Trim)
+                   ' Only the click without an opener says why.
                    Assert.StartsWith("The documentation could not be opened: ", Ui.Messages.Single)
                End Sub)
     End Sub
