@@ -175,11 +175,12 @@ Public Class PrintTests
     <Fact>
     Public Sub PrintAndPreviewTakeTurns()
         Dim Folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim Printed = Function() If(Directory.Exists(Folder), Directory.GetFiles(Folder, "*.pdf").Length, 0)
+        ' CUPS may number jobs again after a restart, so a new PDF can take an old one's name.
+        Dim Since As Date = Now
+        Dim Printed = Function() If(Directory.Exists(Folder), Directory.GetFiles(Folder, "*.pdf").Count(Function(F) File.GetLastWriteTime(F) >= Since), 0)
         Dim Queued = Function() Process.Start(New ProcessStartInfo("lpstat", "-o") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd
         Ui.Run(Sub()
                    Ui.NewProject(1)
-                   Dim Before As Integer = Printed()
                    Dim Drawn As Integer = 0
                    Dim Count As PrintEventHandler = Sub() Drawn += 1
                    AddHandler Ui.Main.PrintDocument1.EndPrint, Count
@@ -210,7 +211,7 @@ Public Class PrintTests
                    Do While Queued() <> "" AndAlso Now < Patience
                        Threading.Thread.Sleep(200)
                    Loop
-                   Assert.Equal(Before + 2, Printed())
+                   Assert.Equal(2, Printed())
                End Sub)
     End Sub
 End Class
