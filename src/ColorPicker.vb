@@ -219,14 +219,16 @@ Public Class ColorPicker
         e.DrawBackground()
         e.DrawFocusRectangle()
 
-        If e.State = DrawItemState.Selected OrElse e.State = DrawItemState.ComboBoxEdit Then
+        If (e.State And DrawItemState.Selected) = DrawItemState.Selected OrElse e.State = DrawItemState.ComboBoxEdit Then
             br = System.Drawing.Brushes.White
         Else
             br = System.Drawing.Brushes.Black
         End If
 
-        e.Graphics.DrawRectangle(New Pen(c1), rectFocus)
-        e.Graphics.FillRectangle(New SolidBrush(c1), rectFocus)
+        Using p As New Pen(c1), b As New SolidBrush(c1)
+            e.Graphics.DrawRectangle(p, rectFocus)
+            e.Graphics.FillRectangle(b, rectFocus)
+        End Using
         ' Grows the rectangle by one pixel each way so the black outline sits around the filled
         ' swatch.
         rectFocus.Inflate(1, 1)

@@ -46,9 +46,10 @@ Module GlobalsModule
         IsEven = (Number Mod 2 = 0)
     End Function
     Public Function GetImage(ImageName As String) As Image
-        Dim fs As New FileStream(ImageName, FileMode.Open, FileAccess.Read)
+        ' The picture keeps the stream it was read from for its lifetime, so it gets a copy of the
+        ' file in memory; the file itself is closed at once.
+        Dim fs As New MemoryStream(File.ReadAllBytes(ImageName))
         Dim Pic As Image = Image.FromStream(fs)
-        fs.Close()
         GetImage = Pic
     End Function
     Function GetImageDialog() As String
@@ -134,7 +135,7 @@ Module GlobalsModule
                     ' always the reference, a chain of close widths cannot drift.
                     If Type = StockTokensB(1).ToLower.Trim And Thickness = StockTokensB(4).Trim And WidthApproximatelyTheSame(Width, StockTokensB(5)) Then
                         TotalVolume += Val(StockTokensB(9))
-                        TotalLength = GetGreaterWidth(Width, StockTokensB(5))
+                        TotalLength = GetGreaterWidth(TotalLength, StockTokensB(5))
                         CheckStockItemsFlag(j) = True
                     End If
                 End If
@@ -147,8 +148,8 @@ Module GlobalsModule
         Dim value2 As Single
         Dim Result As Single
         Try
-            value1 = width1
-            value2 = width2
+            value1 = Single.Parse(width1, Globalization.CultureInfo.InvariantCulture)
+            value2 = Single.Parse(width2, Globalization.CultureInfo.InvariantCulture)
             If value1 > value2 Then
                 Result = value1
             Else
@@ -164,8 +165,8 @@ Module GlobalsModule
         Dim value1 As Single
         Dim value2 As Single
         Try
-            value1 = Width1
-            value2 = Width2
+            value1 = Single.Parse(Width1, Globalization.CultureInfo.InvariantCulture)
+            value2 = Single.Parse(Width2, Globalization.CultureInfo.InvariantCulture)
             ' The tolerance is inclusive.
             If Math.Abs(value1 - value2) <= StockWidthVariance Then
                 WidthApproximatelyTheSame = True
@@ -178,7 +179,7 @@ Module GlobalsModule
     End Function
     Public Function CalcMovingAverage(arr As Integer(), ByVal Range As Integer) As Integer()
         Dim i As Integer
-        Dim Cnt As Integer
+        Dim Cnt As Double
         Dim e As Integer
         Dim s As Integer
         ' An empty arr gives an empty result, and a Range of 0 returns a copy.
@@ -198,8 +199,8 @@ Module GlobalsModule
             End If
             Cnt = 0
             For j As Integer = s To e
-                ' Cnt is an Integer, so the sum is rounded after every addition. For {1,2,3} with
-                ' Range 1, element 1 gives 0, then 1, then 2.
+                ' The sum is rounded once, into the Integer result. For {1,2,3} with Range 1,
+                ' element 1 gives 2.
                 Cnt += (arr(j) / (e + 1 - s))
             Next j
             NewArray(i) = Cnt

@@ -128,6 +128,8 @@ Public Class IndexWheelsForm
         Next j
 
         e.Graphics.DrawString(SEGMENTS.ToString & " " & "Segmented Index Wheel", title_font, Brushes.Black, CSng(20), CSng(20))
+        segment_font.Dispose()
+        title_font.Dispose()
 
     End Sub
 

@@ -61,6 +61,7 @@ Public Class RegularFigureForm
         For Indx = 0 To ptKircle.Count - 2
             e.Graphics.DrawLine(Pens.Black, ptKircle(Indx), ptKircle(Indx + 1))
         Next
+        fnt.Dispose()
     End Sub
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged

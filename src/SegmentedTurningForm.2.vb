@@ -12,10 +12,14 @@ Partial Public Class SegmentedTurningForm
         Dim result As String = checkUnSavedData() 'prompt to save modifications
         If result = "save" Then
             mnuSave.PerformClick()
+            ' A cancelled Save As leaves the project unsaved, and it stays.
+            If isDirty Then Exit Sub
         ElseIf result = "cancel" Then 'exit now
             Exit Sub
         End If
 
+        NewForm.ShowDialog()
+        If NewFormCancel = True Then Exit Sub
         ' The pictures are cleared so a new project does not carry the previous project's pictures
         ' into its save.
         OpenFileName = String.Empty 'show dialog for new bowl
@@ -24,8 +28,6 @@ Partial Public Class SegmentedTurningForm
         RichPanel2.BackgroundImage = Nothing
         RichPanel2.Tag = "no image"
 
-        NewForm.ShowDialog()
-        If NewFormCancel = True Then Exit Sub
         Dim s As String 'build personal data string from run-time default values
         s = "New Bowl # " & vbCrLf & _
             BaseText
@@ -50,6 +52,7 @@ Partial Public Class SegmentedTurningForm
         Dim result As String = checkUnSavedData() 'prompt to save modifications
         If result = "save" Then
             mnuSave.PerformClick()
+            If isDirty Then Exit Sub
         ElseIf result = "cancel" Then 'exit now
             Exit Sub
         End If
@@ -123,8 +126,8 @@ Partial Public Class SegmentedTurningForm
             Select Case MessageBox.Show("The data in the project has changed. Do you want to save changes?", _
                                     "Segmented Turning", MessageBoxButtons.YesNoCancel)
                 Case Windows.Forms.DialogResult.Yes
-                    ' isDirty is cleared before the caller runs the save.
-                    isDirty = False
+                    ' isDirty stays set until the caller's save clears it, so a cancelled Save As
+                    ' shows.
                     Return "save"
                 Case Windows.Forms.DialogResult.No
                     isDirty = False
@@ -234,19 +237,18 @@ Partial Public Class SegmentedTurningForm
     End Function
     Private Sub DisplayData(ByVal DataText As String)
 
+        Dim LineCount As Integer
+        Dim DataLines As String() = Split(DataText, vbCrLf)
+        ' Integer division: the count passes only with three or more lines. For example, 2 lines
+        ' gives 2 \ 3 = 0 and is rejected before the grid is touched; OpenFile shows the message.
+        If Not DataLines.Count \ 3 >= 1 Then ' at least a title line and the base number of segments and one ring value
+            Throw New Exception(OpenFileName & " does not contain any data. Open another project or click New for a new project.")
+        End If
         ' Clearing the columns also removes every row. The columns are then rebuilt in the fixed
         ' order.
         RemoveAllRowsFromDataGrid()
         AddDataGridViewColumns()
 
-        Dim LineCount As Integer
-        Dim DataLines As String() = Split(DataText, vbCrLf)
-        ' Integer division: the count passes only with three or more lines. For example, 2 lines
-        ' gives 2 \ 3 = 0 and is rejected.
-        If Not DataLines.Count \ 3 >= 1 Then ' at least a title line and the base number of segments and one ring value
-            AnyErrors(OpenFileName & " does not contain any data. Open another project or click New for a new project.")
-            Exit Sub
-        End If
         LineCount = 1
         TitleTextBox.Text = DataLines(0)
 
@@ -580,6 +582,10 @@ Partial Public Class SegmentedTurningForm
 
         Dim tempInt As Integer
         Dim tempSingle, singleResult As Single
+        ' Cells hold numbers with a "." and no group separator, whatever the culture, since the
+        ' saved file is comma separated and read back with Val. A typed number that does not read
+        ' so is read in the user's culture, e.g. "1234,5" with a decimal comma.
+        Dim Invariant As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
 
         Try
             Select Case e.ColumnIndex
@@ -600,27 +606,27 @@ Partial Public Class SegmentedTurningForm
                     ' If the value does not convert, CInt throws. The catch below swallows the
                     ' exception and leaves the cell as typed.
                     tempInt = CInt(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
-                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), tempInt.ToString("N0"))
+                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), tempInt.ToString("0"))
                     If LinkNumberOfSegmentsAndAngle Then
                         ' Mitre angle is 180 divided by the segment count. For example, 12
                         ' segments gives 15.00.
                         SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex + 1), _
-                                           (180 / tempInt).ToString("N2"))
+                                           (180 / tempInt).ToString("0.00", Invariant))
                     End If
 
                 Case 3 ' mitre angle
-                    tempSingle = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
-                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), tempSingle.ToString("N2"))
+                    If Not Single.TryParse(CStr(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value), Globalization.NumberStyles.Float, Invariant, tempSingle) Then tempSingle = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), tempSingle.ToString("0.00", Invariant))
                     If LinkNumberOfSegmentsAndAngle Then
                         ' This is the inverse of the segment-count link. For example, an angle of
                         ' 15 gives 12 segments.
                         SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex - 1), _
-                                           (180 / tempSingle).ToString("N0"))
+                                           (180 / tempSingle).ToString("0"))
                     End If
 
                 Case 4, 5, 6 ' Thickness,Width,Radius
-                    singleResult = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
-                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), singleResult.ToString("N2"))
+                    If Not Single.TryParse(CStr(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value), Globalization.NumberStyles.Float, Invariant, singleResult) Then singleResult = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+                    SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), singleResult.ToString("0.00", Invariant))
 
             End Select
         Catch ex As Exception
@@ -684,7 +690,7 @@ Partial Public Class SegmentedTurningForm
                     ' An empty width counts as 0; without segments, angle or radius there is nothing to compute.
                     If ColumnNumber <> 5 Then Computed = False
                 ElseIf IsNumeric(s) Then
-                    Values(ColumnNumber) = CDbl(s)
+                    Values(ColumnNumber) = Val(s)
                 Else
                     Errors = "Ring " & CStr(Cells(0).Value) & ": " & DataGridView1.Columns(ColumnNumber).HeaderText & _
                         " '" & s & "' is not a number."
@@ -695,9 +701,10 @@ Partial Public Class SegmentedTurningForm
                 Dim Angle As Double = Values(3) * Cvt2Radian
                 Dim SegmentLength As Double = 2 * Values(6) * Tan(Angle)
                 If SinRadioButton.Checked Then SegmentLength = 2 * Values(6) * Sin(Angle)
-                ' No group separator: the saved file is comma separated and read back with Val.
-                Cells(7).Value = SegmentLength.ToString("0.00")
-                Cells(8).Value = (SegmentLength - 2 * Values(5) * Tan(Angle)).ToString("0.00")
+                ' A point and no group separator, whatever the culture: the saved file is comma separated
+                ' and read back with Val.
+                Cells(7).Value = SegmentLength.ToString("0.00", Globalization.CultureInfo.InvariantCulture)
+                Cells(8).Value = (SegmentLength - 2 * Values(5) * Tan(Angle)).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
                 Cells(9).Value = (Values(2) * SegmentLength).ToString("0")
             Else
                 Cells(7).Value = Nothing

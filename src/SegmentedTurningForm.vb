@@ -53,8 +53,8 @@ Partial Public Class SegmentedTurningForm
     Private Sub SegmentedTurningForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Select Case checkUnSavedData()
             ' Saving goes through the menu item so closing uses the same save path as the menu and
-            ' toolbar.
-            Case "save" : mnuSave.PerformClick()
+            ' toolbar; a cancelled Save As keeps the form open.
+            Case "save" : mnuSave.PerformClick() : e.Cancel = isDirty
             Case "cancel" : e.Cancel = True : Exit Sub
         End Select
     End Sub

@@ -17,6 +17,7 @@ Public Class SettingsForm
             .Items.Add(0.5)
             .Items.Add(0.6)
             .Items.Add(0.7)
+            .Items.Add(0.8)
             .Items.Add(0.9)
             .Items.Add(1)
 
@@ -35,9 +36,8 @@ Public Class SettingsForm
         If StockWidthVariance < 0 Or StockWidthVariance > 10 Then
             StockWidthVariance = 5
         End If
-        ' CSng throws on text that is not a number; by then the fields above are already changed
-        ' but nothing has been saved.
-        Tension = CSng(TensionComboBox.Text)
+        ' Text that is not a number keeps the tension as it was.
+        If IsNumeric(TensionComboBox.Text) Then Tension = CSng(TensionComboBox.Text)
         My.Settings.Creator = TextBoxCreator.Text.Trim
         Creator = TextBoxCreator.Text.Trim
         My.Settings.RowAlternatingColor = RowAlternatingColor

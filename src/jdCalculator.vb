@@ -103,12 +103,15 @@ Public Class jdCalculator
             If type = eTokenType.end_of_formula Then
                 If result.StartsWith("?") Then Return result
                 ' Double formatting switches to exponent form for very large or very small
-                ' magnitudes, such as 1E+20, and CDec reformats the value as a Decimal. Beyond
-                ' Decimal's range of about 7.9E+28, CDec overflows and the Catch returns that
+                ' magnitudes, such as 1E+20, and CDec reformats the value as a Decimal where that
+                ' keeps it; a value too small for a Decimal, such as 1E-30, keeps its exponent.
+                ' Beyond Decimal's range of about 7.9E+28, CDec overflows and the Catch returns that
                 ' message instead.
-                If result.Contains("E") Then result = CStr(CDec(result)) 'remove scientific notation from results
+                If result.Contains("E") AndAlso IsNumeric(result) AndAlso CDbl(CDec(result)) = CDbl(result) Then result = CStr(CDec(result)) 'remove scientific notation from results
                 Return result
             End If
+            ' Input left over after a whole expression, such as a stray ")", is an error.
+            If Not result.StartsWith("?") Then Return RaiseError("Unexpected input after the expression")
             Return result
         Catch ex As Exception
             Return ex.Message
@@ -293,6 +296,7 @@ Public Class jdCalculator
                 If CurrentChar = Quote Then
                     'this is not the end of the string, the quote must be added to the value
                     value &= CurrentChar
+                    NextChar()
                     'then the loop continues
                 Else
                     'no more quote. This is the end.
@@ -356,7 +360,8 @@ Public Class jdCalculator
                         NextToken()
                         Exit Do
                     Case eTokenType.value_number
-                        v1 = Double.Parse(value.ToString)
+                        ' ParseNumber takes only digits and ".", whatever the culture.
+                        v1 = Double.Parse(value.ToString, Globalization.CultureInfo.InvariantCulture)
                         NextToken()
                         Exit Do
                     Case eTokenType.open_parenthesis
@@ -597,7 +602,7 @@ Public Class jdCalculator
             '================================================================
             If fnName = "E" Then
                 'scientific number
-                If r = Nothing Then Throw New Exception("Nothing is an illegal value scientific notation E. ")
+                If r Is Nothing Then Throw New Exception("Nothing is an illegal value scientific notation E. ")
                 Return 10 ^ r
             End If
             ' Names are matched case-insensitively here, unlike the keywords in ParseIdentifier.
@@ -848,7 +853,7 @@ Public Class jdCalculator
                             TypeString = "1234567890"  'numbers only
                         End If
                     Else 'character does not belong to allowed type
-                        If stringRegisteredChars = String.Empty Then Exit Do ' if no chars were registered there might be 2 Es ie 32E^e2.  In this case exit to avoid infinate loop
+                        If stringRegisteredChars = String.Empty Then Continue Do ' no chars were registered, so this E is no exponent (32E^e2, or in a name); the search goes on after it
                         suffix = Exp.Substring(i)
                         Exp = ePart & stringRegisteredChars & ")" & suffix
                         Exit For

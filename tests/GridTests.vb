@@ -126,6 +126,16 @@ Public Class GridEditTests
                    Assert.Equal("Base 120x20mm", Ui.Cell(0, 0))
                    Ui.Type(2, 5, "abc")
                    Assert.Equal("abc", Ui.Cell(2, 5))
+                   ' With a decimal comma the cell still holds a point and no group separator, as
+                   ' the comma separated file needs.
+                   Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                   Try
+                       Ui.Type(3, 6, "1234,5")
+                       Assert.Equal("1234.50", Ui.Cell(3, 6))
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = Culture
+                   End Try
                End Sub)
     End Sub
 

@@ -113,6 +113,17 @@ Public Class PictureTests
                    F.ToolStripButtonCalculator.PerformClick()
                    Assert.Equal(Shown, F.JdCalculator1.Visible)
                    Assert.Equal("14", F.JdCalculator1.EvaluateExpression("2*(3+4)", False))
+                   ' A doubled quote is one quote in a string, and input left over is an error.
+                   Assert.Equal("it's", F.JdCalculator1.EvaluateExpression("'it''s'", False))
+                   Assert.StartsWith("? ", F.JdCalculator1.EvaluateExpression("2*3)", False))
+                   ' A number is read with its point whatever the culture.
+                   Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                   Try
+                       Assert.Equal("3", F.JdCalculator1.EvaluateExpression("1.5*2", False))
+                   Finally
+                       Threading.Thread.CurrentThread.CurrentCulture = Culture
+                   End Try
                End Sub)
     End Sub
 
@@ -142,11 +153,21 @@ Public Class PictureTests
     <Fact>
     Public Sub SettingsCreatorShowsAndIsKept()
         Ui.Run(Sub()
+                   Dim Failure As Exception = Nothing, WasTension As Single = Tension
                    Ui.OnDialog(Ui.OnForm(Of SettingsForm)(Sub(S)
                                                               S.TextBoxCreator.Text = "Alex"
-                                                              S.ButtonOK.PerformClick()
+                                                              ' A tension that is not a number is left as it was.
+                                                              S.TensionComboBox.Text = "abc"
+                                                              Try
+                                                                  S.ButtonOK.PerformClick()
+                                                              Catch ex As Exception
+                                                                  Failure = ex
+                                                                  S.Close()
+                                                              End Try
                                                           End Sub))
                    Ui.Main.ToolStripButtonSettings.PerformClick()
+                   Assert.Null(Failure)
+                   Assert.Equal(WasTension, Tension)
                    Assert.Equal("Alex", Ui.Main.LabelCreator.Text)
                    Segmented_Turning_Helper.My.MySettings.Default.Reload()
                    Assert.Equal("Alex", Segmented_Turning_Helper.My.MySettings.Default.Creator)

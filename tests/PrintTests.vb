@@ -84,6 +84,8 @@ Public Class PrintTests
                    Ui.Main.ShowProjectDrawingToolStripMenuItem.PerformClick()
                    Assert.True(DrawError)
                    Assert.StartsWith("Please enter dimensions of base", Ui.Messages.Single)
+                   ' Smoothing the outline averages without rounding each part.
+                   Assert.Equal({1, 1, 1}, CalcMovingAverage({1, 1, 1}, 1))
                End Sub)
     End Sub
 

@@ -21,11 +21,46 @@ Public Class ProjectTests
                    Ui.NewProject(3, 150, 25)
                    Assert.Equal({"Base 150x25mm", "1", "2", "3"}, Enumerable.Range(0, 4).Select(Function(R) Ui.Cell(R, 0)))
                    Assert.Equal(4, Ui.Main.DataGridView1.RowCount)
+                   Ui.Main.RichPanel1.BackgroundImage = New Bitmap(4, 4)
+                   Ui.Main.RichPanel1.Tag = "kept.png"
                    Ui.OnDialog(Ui.OnForm(Of NewForm)(Sub(F) F.ButtonCancel.PerformClick()))
                    Ui.Main.mnuNew.PerformClick()
                    Assert.True(NewFormCancel)
                    Assert.Equal(4, Ui.Main.DataGridView1.RowCount)
                    Assert.Equal("Base 150x25mm", Ui.Cell(0, 0))
+                   ' The project keeps its picture too.
+                   Assert.Equal("kept.png", Ui.Main.RichPanel1.Tag)
+                   Assert.NotNull(Ui.Main.RichPanel1.BackgroundImage)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveChosenAtTheQuestionThenCancelledKeepsTheProject()
+        Ui.Run(Sub()
+                   Dim F = Ui.Main
+                   Ui.NewProject(2)
+                   Ui.Type(1, 1, "oak")
+                   Dim NewShown As Boolean = False
+                   Ui.OnDialog(Ui.OnForm(Of NewForm)(Sub(N)
+                                                          NewShown = True
+                                                          N.ButtonOK.PerformClick()
+                                                      End Sub))
+                   ' New, Close and Open each ask; Yes goes to Save As, which is cancelled.
+                   Dim Acts() As Action = {Sub() F.mnuNew.PerformClick(), Sub() F.ToolStripButtonClose.PerformClick(), Sub() F.mnuOpen.PerformClick()}
+                   For Each Act As Action In Acts
+                       Ui.OnDialog(Function(M)
+                                       If M.GetType.Name <> "MessageBoxForm" Then Return False
+                                       M.DialogResult = DialogResult.Yes
+                                       Return True
+                                   End Function)
+                       Ui.OnDialog(Ui.Answer(Nothing, "Cancel"))
+                       ' Should Open go on, its own dialog is cancelled too.
+                       If Act Is Acts.Last Then Ui.OnDialog(Ui.Answer(Nothing, "Cancel"))
+                       Act()
+                       Assert.True(F.Visible)
+                       Assert.Equal("oak", Ui.Cell(1, 1))
+                   Next
+                   Assert.False(NewShown)
                End Sub)
     End Sub
 
