@@ -128,14 +128,8 @@ Public Class GridEditTests
                    Assert.Equal("abc", Ui.Cell(2, 5))
                    ' With a decimal comma the cell still holds a point and no group separator, as
                    ' the comma separated file needs.
-                   Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
-                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-                   Try
-                       Ui.Type(3, 6, "1234,5")
-                       Assert.Equal("1234.50", Ui.Cell(3, 6))
-                   Finally
-                       Threading.Thread.CurrentThread.CurrentCulture = Culture
-                   End Try
+                   Ui.InCulture("de-DE", Sub() Ui.Type(3, 6, "1234,5"))
+                   Assert.Equal("1234.50", Ui.Cell(3, 6))
                End Sub)
     End Sub
 

@@ -117,13 +117,7 @@ Public Class PictureTests
                    Assert.Equal("it's", F.JdCalculator1.EvaluateExpression("'it''s'", False))
                    Assert.StartsWith("? ", F.JdCalculator1.EvaluateExpression("2*3)", False))
                    ' A number is read with its point whatever the culture.
-                   Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
-                   Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-                   Try
-                       Assert.Equal("3", F.JdCalculator1.EvaluateExpression("1.5*2", False))
-                   Finally
-                       Threading.Thread.CurrentThread.CurrentCulture = Culture
-                   End Try
+                   Ui.InCulture("de-DE", Sub() Assert.Equal("3", F.JdCalculator1.EvaluateExpression("1.5*2", False)))
                End Sub)
     End Sub
 

@@ -141,6 +141,17 @@ Public Module Ui
             {New MouseEventArgs(Button, 1, At.X, At.Y, 0)})
     End Sub
 
+    ''' <summary>Runs Act under the culture of that name, as a user's settings set it, then sets it back.</summary>
+    Public Sub InCulture(ByVal Name As String, ByVal Act As Action)
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(Name)
+        Try
+            Act()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+    End Sub
+
     Public Function Cell(ByVal Row As Integer, ByVal Column As Integer) As String
         Return CStr(Main.DataGridView1.Rows(Row).Cells(Column).Value)
     End Function
