@@ -14,7 +14,7 @@ Public Class IndexWheelsForm
         Panel1.Invalidate()
     End Sub
 
-    Private Sub ButtonClose_Cancel_Click(sender As Object, e As EventArgs) Handles ButtonClose.Click
+    Private Sub ButtonClose_Click(sender As Object, e As EventArgs) Handles ButtonClose.Click
         ' A zero count tells the rest of the program that no wheel was chosen.
         IndexWheelCancel = True
         IndexWheelSegments = 0

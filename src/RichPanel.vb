@@ -42,7 +42,7 @@ Public Class RichPanel
         End Set
     End Property
 
-    Private Sub RichLabel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub RichPanel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             'mouse is down
             MouseDownFlag = True
@@ -87,7 +87,7 @@ Public Class RichPanel
     ''' While no button is held this only updates the cursor; after a left press it moves or resizes
     ''' the panel until MouseUp.
     ''' </summary>
-    Private Sub RichLabel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub RichPanel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         Dim diffX As Integer
         Dim diffY As Integer
 
@@ -193,7 +193,7 @@ Public Class RichPanel
 
     End Sub
 
-    Private Sub RichLabel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Private Sub RichPanel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         'not moving
         MoveFlag = False
         'mouse is no longer down

@@ -59,7 +59,7 @@ Partial Public Class SegmentedTurningForm
         End Select
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SegmentedTurningForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ExportLabel.Visible = False
         InitDir = Application.StartupPath + "\Projects\"
         ' The Images subfolder is only created together with a missing Projects folder.
@@ -181,10 +181,10 @@ Partial Public Class SegmentedTurningForm
         isDirty = False
     End Sub
 
-    Private Sub Form1_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub SegmentedTurningForm_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 
-    Private Sub ButtonAddRow_Click_1(sender As System.Object, e As System.EventArgs) _
+    Private Sub ButtonAddRow_Click(sender As System.Object, e As System.EventArgs) _
         Handles ButtonAddRow.Click
         AddRowToGrid()
     End Sub
