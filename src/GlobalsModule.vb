@@ -64,8 +64,8 @@ Module GlobalsModule
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' ImageFileName is set even when the extension is rejected.
             ImageFileName = OpenFileDialog1.FileName
-            Dim File As String = Path.GetExtension(ImageFileName)
-            Select Case File.ToLower
+            Dim Extension As String = Path.GetExtension(ImageFileName)
+            Select Case Extension.ToLower
                 Case ".bmp", ".emf", ".gif", ".jpg", ".png", ".tif", ".wmf"
                     Return OpenFileDialog1.FileName
                 Case Else
@@ -76,19 +76,19 @@ Module GlobalsModule
         Return String.Empty
     End Function
     Sub GetStockList(ByVal a As Object())
-        Dim ImageTable As New List(Of String)
+        Dim RingTable As New List(Of String)
         Dim k As Integer
         For k = 1 To a.Count - 1
             ' Row 0 of a is never read. Rows starting with "image" or "base", in any case, are
             ' left out of the stock totals.
             If Not ((a(k).ToLower.StartsWith("image")) Or (a(k).ToLower.StartsWith("base"))) Then
-                ImageTable.Add(a(k))
+                RingTable.Add(a(k))
             End If
         Next k
         Dim i As Integer
-        Dim CheckStockItemsFlag(ImageTable.Count - 1) As Boolean
+        Dim CheckStockItemsFlag(RingTable.Count - 1) As Boolean
         Dim FirstRowUnaccountedFor As Integer = -1
-        For i = 0 To ImageTable.Count - 1
+        For i = 0 To RingTable.Count - 1
             CheckStockItemsFlag(i) = False
         Next i
         ' Each pass takes the first unmarked row as the start of a group and marks every matching
@@ -96,7 +96,7 @@ Module GlobalsModule
         ' array is empty and the loop exits at once.
         Do
             FirstRowUnaccountedFor = -1
-            For i = 0 To ImageTable.Count - 1
+            For i = 0 To RingTable.Count - 1
                 If CheckStockItemsFlag(i) = False Then
                     FirstRowUnaccountedFor = i
                     Exit For
@@ -108,39 +108,39 @@ Module GlobalsModule
             Dim Type As String = "*"
             Dim Thickness As String = "0"
             Dim Width As String = "0"
-            Dim TotalVolume As Single = 0
-            Dim TotalLength As String = 0
+            Dim TotalLength As Single = 0
+            Dim GreatestWidth As String = 0
             Dim j As Integer
             Dim StockTokens() As String
-            For j = FirstRowUnaccountedFor To ImageTable.Count - 1
+            For j = FirstRowUnaccountedFor To RingTable.Count - 1
                 If CheckStockItemsFlag(j) = False Then
                     ' Each row needs at least ten comma-separated fields: 1 is type, 4 is
                     ' thickness, 5 is width, 9 is length.
-                    StockTokens = Split(ImageTable(j), ",")
+                    StockTokens = Split(RingTable(j), ",")
                     Type = StockTokens(1).ToLower.Trim
                     Thickness = StockTokens(4).Trim
                     Width = StockTokens(5).Trim
-                    TotalLength = Width
-                    TotalVolume = Val(StockTokens(9))
+                    GreatestWidth = Width
+                    TotalLength = Val(StockTokens(9))
                     CheckStockItemsFlag(j) = True
                     Exit For
                 End If
             Next j
             Dim StockTokensB() As String
-            For j = FirstRowUnaccountedFor To ImageTable.Count - 1
+            For j = FirstRowUnaccountedFor To RingTable.Count - 1
                 If CheckStockItemsFlag(j) = False Then
-                    StockTokensB = Split(ImageTable(j), ",")
+                    StockTokensB = Split(RingTable(j), ",")
                     ' Rows match on type (case-insensitive), the exact thickness text, and a width
                     ' within StockWidthVariance of the group's first row. Since the first row is
                     ' always the reference, a chain of close widths cannot drift.
                     If Type = StockTokensB(1).ToLower.Trim And Thickness = StockTokensB(4).Trim And WidthApproximatelyTheSame(Width, StockTokensB(5)) Then
-                        TotalVolume += Val(StockTokensB(9))
-                        TotalLength = GetGreaterWidth(TotalLength, StockTokensB(5))
+                        TotalLength += Val(StockTokensB(9))
+                        GreatestWidth = GetGreaterWidth(GreatestWidth, StockTokensB(5))
                         CheckStockItemsFlag(j) = True
                     End If
                 End If
             Next j
-            StockList.Add(Type & ", Thickness " & Thickness & "mm, Width " & TotalLength & "mm : Total Length = " & TotalVolume.ToString & "mm")
+            StockList.Add(Type & ", Thickness " & Thickness & "mm, Width " & GreatestWidth & "mm : Total Length = " & TotalLength.ToString & "mm")
         Loop
     End Sub
     Public Function GetGreaterWidth(width1 As String, width2 As String) As String

@@ -29,8 +29,8 @@ Public Class RegularFigureForm
     ''' Draws a spoke from the panel centre to each vertex, then joins the vertices.
     ''' </summary>
     Friend Sub Panel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
-        Dim ptKircle As New List(Of PointF)
-        ptKircle.Clear()
+        Dim ptCircle As New List(Of PointF)
+        ptCircle.Clear()
         Dim radius As Single = RegularFigureSize
         Dim NumberOfSides As Integer = RegularFigureSides
         Dim fnt As New Font("Calibri", 12, FontStyle.Italic)
@@ -53,13 +53,13 @@ Public Class RegularFigureForm
             'draw segmentation lines
             e.Graphics.DrawLine(Pens.Black, xsize, ysize, x + xsize, y + ysize)
             ' Point takes whole numbers, so each vertex snaps to a pixel.
-            ptKircle.Add(New Point(x + xsize, y + ysize))
+            ptCircle.Add(New Point(x + xsize, y + ysize))
         Next
 
         'draw figure
-        ptKircle.Add(ptKircle(0))
-        For Indx = 0 To ptKircle.Count - 2
-            e.Graphics.DrawLine(Pens.Black, ptKircle(Indx), ptKircle(Indx + 1))
+        ptCircle.Add(ptCircle(0))
+        For Indx = 0 To ptCircle.Count - 2
+            e.Graphics.DrawLine(Pens.Black, ptCircle(Indx), ptCircle(Indx + 1))
         Next
         fnt.Dispose()
     End Sub
@@ -67,42 +67,42 @@ Public Class RegularFigureForm
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
         RegularFigureSides = CInt(NumericUpDown1.Value)
         GetRegularPolygonSizeFromRadioButton()
-        If RegularFigureSize = 0 Then GetRegularPolygonSizefromSpecifiedSize()
+        If RegularFigureSize = 0 Then GetRegularPolygonSizeFromSpecifiedSize()
         Panel1.Invalidate()
     End Sub
     Private Sub PanelTriangle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelTriangle.Click
         GetRegularPolygonSizeFromRadioButton()
-        If RegularFigureSize = 0 Then GetRegularPolygonSizefromSpecifiedSize()
+        If RegularFigureSize = 0 Then GetRegularPolygonSizeFromSpecifiedSize()
         ' Setting Value raises ValueChanged, which repaints.
         NumericUpDown1.Value = 3
     End Sub
     Private Sub PanelSquare_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelSquare.Click
         GetRegularPolygonSizeFromRadioButton()
-        If RegularFigureSize = 0 Then GetRegularPolygonSizefromSpecifiedSize()
+        If RegularFigureSize = 0 Then GetRegularPolygonSizeFromSpecifiedSize()
         NumericUpDown1.Value = 4
     End Sub
 
     Private Sub PanelPentagon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelPentagon.Click
         GetRegularPolygonSizeFromRadioButton()
-        If RegularFigureSize = 0 Then GetRegularPolygonSizefromSpecifiedSize()
+        If RegularFigureSize = 0 Then GetRegularPolygonSizeFromSpecifiedSize()
         NumericUpDown1.Value = 5
     End Sub
 
     Private Sub PanelHexagon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelHexagon.Click
         GetRegularPolygonSizeFromRadioButton()
-        If RegularFigureSize = 0 Then GetRegularPolygonSizefromSpecifiedSize()
+        If RegularFigureSize = 0 Then GetRegularPolygonSizeFromSpecifiedSize()
         NumericUpDown1.Value = 6
     End Sub
 
     Private Sub PanelHeptagon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelHeptagon.Click
         GetRegularPolygonSizeFromRadioButton()
-        If RegularFigureSize = 0 Then GetRegularPolygonSizefromSpecifiedSize()
+        If RegularFigureSize = 0 Then GetRegularPolygonSizeFromSpecifiedSize()
         NumericUpDown1.Value = 7
     End Sub
 
     Private Sub PanelOctagon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelOctagon.Click
         GetRegularPolygonSizeFromRadioButton()
-        If RegularFigureSize = 0 Then GetRegularPolygonSizefromSpecifiedSize()
+        If RegularFigureSize = 0 Then GetRegularPolygonSizeFromSpecifiedSize()
         NumericUpDown1.Value = 8
     End Sub
 
@@ -122,7 +122,7 @@ Public Class RegularFigureForm
         RadioButtonSmallSize.Checked = False
         RadioButtonMediumSize.Checked = False
         RadioButtonLargeSize.Checked = False
-        GetRegularPolygonSizefromSpecifiedSize()
+        GetRegularPolygonSizeFromSpecifiedSize()
         Panel1.Invalidate()
     End Sub
 
@@ -145,7 +145,7 @@ Public Class RegularFigureForm
         End If
     End Sub
 
-    Private Sub GetRegularPolygonSizefromSpecifiedSize()
+    Private Sub GetRegularPolygonSizeFromSpecifiedSize()
         'sin(0.5*360/N)=0.5*h/R
         RegularFigureSides = CInt(NumericUpDown1.Value)
         Dim alpha As Single = 180 / RegularFigureSides

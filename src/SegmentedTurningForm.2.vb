@@ -957,14 +957,14 @@ Partial Public Class SegmentedTurningForm
     ''' Draws a half section of the bowl to scale into bmpDrawingSurface, the centre line on the left:
     ''' the base from the base cell ("Base DxHmm") and each ring with a thickness and radius stacked
     ''' on it, its outline a curve of the CurveTension setting. ObjectSize is the part drawn on.
-    ''' DrawError is set, and Msg1 shown, when the base can't be read.
+    ''' DrawError is set, and BaseFormatMessage shown, when the base can't be read.
     ''' </summary>
     Private Sub DrawProjectProfile()
         Const Margin As Integer = 20
         Dim Base() As String = Split(Mid(CStr(DataGridView1.Rows(0).Cells(0).Value) & "", 6), "x")
         DrawError = Base.Length <> 2 OrElse Val(Base(0)) <= 0 OrElse Val(Base(1)) <= 0
         If DrawError Then
-            AnyMessage(Msg1)
+            AnyMessage(BaseFormatMessage)
             Exit Sub
         End If
         ' Each part as outer radius, inner radius, bottom and top, in mm from the centre line and the foot.

@@ -37,7 +37,7 @@ Partial Public Class SegmentedTurningForm
     ''' and height in mm, separated by "x". Any change to that input format should also change this
     ''' text.
     ''' </summary>
-    Const Msg1 As String = "Please enter dimensions of base (in mm) in first cell of first row, in the format 'Base Diameter x Height'"
+    Const BaseFormatMessage As String = "Please enter dimensions of base (in mm) in first cell of first row, in the format 'Base Diameter x Height'"
     ''' <summary>
     ''' Starts False, so pictures begin in their normal, non-maximised size.
     ''' </summary>

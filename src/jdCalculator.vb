@@ -88,7 +88,7 @@ Public Class jdCalculator
         ' The test is case-sensitive, so only uppercase E marks scientific notation. It must run
         ' before tokenizing because ParseNumber reads no exponent.
         If Exp.Contains("E") Then 'condition formula if in scientific notation
-            Exp = ScientificNotationToDecimal3(Exp)
+            Exp = ScientificNotationToDecimal(Exp)
         End If
         Try
             Dim result As String
@@ -800,8 +800,8 @@ Public Class jdCalculator
     ''' spaces between them. The second pass wraps the exponent in parentheses. For example, "2E-3"
     ''' becomes "2*E(-3)", which evaluates to 2 * 10^-3 = 0.002.
     ''' </summary>
-    Function ScientificNotationToDecimal3(ByVal Exp As String) As String 'use when scientific notation including space
-        ' All writing checks to alowable syntax must be in EvaluateExpression not ScientificNotationToDecimal3
+    Function ScientificNotationToDecimal(ByVal Exp As String) As String 'use when scientific notation including space
+        ' All writing checks to alowable syntax must be in EvaluateExpression not ScientificNotationToDecimal
         Dim c As Char
         Dim ex As String = "000000000000000000000000000000"
         Dim ePart As String
