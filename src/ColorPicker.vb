@@ -205,7 +205,6 @@ Public Class ColorPicker
         Dim rectFocus As Rectangle
         Dim br As Brush
         Dim c1 As Color
-        Dim c2 As Color
 
         ' Index is -1 when there is no item to draw.
         If e.Index < 0 Then
@@ -246,8 +245,6 @@ Public Class ColorPicker
     End Sub
 
     Private Sub ShowColorTextBox(C As Color)
-
-        Dim Argb As String = C.ToArgb.ToString
 
         ColorTextBox.Location = PanelColor.Location
         ColorTextBox.Size = PanelColor.Size

@@ -47,10 +47,10 @@ Public Class IndexWheelsForm
         Dim segment_angle As Single = CSng(360 / SEGMENTS)
 
         ' Calculate the radii.
-        Dim radius1 As Single = CSng(Panel1.Height \ 2 - 20)        ' wheel outer
-        Dim radius2 As Single = CSng(radius1 - 10)                  ' tick outer
-        Dim radius3 As Single = CSng(radius1 - 30)                  ' tick inner
-        Dim radius4 As Single = CSng(100)                           ' center
+        Dim radius1 As Single = Panel1.Height \ 2 - 20              ' wheel outer
+        Dim radius2 As Single = radius1 - 10                        ' tick outer
+        Dim radius3 As Single = radius1 - 30                        ' tick inner
+        Dim radius4 As Single = 100                                 ' center
 
         ' Calculate the center.
         x = Panel1.Width \ 2
@@ -100,7 +100,7 @@ Public Class IndexWheelsForm
             dx = CSng(radius1 * Math.Cos(theta))
             dy = CSng(radius1 * Math.Sin(theta))
 
-            e.Graphics.DrawLine(Pens.Black, CSng(x), CSng(y), dx + x, dy + y)
+            e.Graphics.DrawLine(Pens.Black, x, y, dx + x, dy + y)
         Next sngAngle
 
         ' Draw the segment numbers
@@ -122,12 +122,12 @@ Public Class IndexWheelsForm
             ty = CSng(((radius1 + 15) * Math.Sin(theta)))
             ' DrawString places the text by its top-left corner, so pulling back 10 px roughly
             ' centres each number on its point, 15 px outside the outer ring.
-            j_x = CInt(x - 10)
-            j_y = CInt(y - 10)
+            j_x = x - 10
+            j_y = y - 10
             e.Graphics.DrawString(segment_num.ToString(), segment_font, Brushes.Black, tx + j_x, ty + j_y)
         Next j
 
-        e.Graphics.DrawString(SEGMENTS.ToString & " " & "Segmented Index Wheel", title_font, Brushes.Black, CSng(20), CSng(20))
+        e.Graphics.DrawString(SEGMENTS.ToString & " " & "Segmented Index Wheel", title_font, Brushes.Black, 20, 20)
         segment_font.Dispose()
         title_font.Dispose()
 

@@ -30,10 +30,8 @@ Public Class RegularFigureForm
     ''' </summary>
     Friend Sub Panel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel1.Paint
         Dim ptCircle As New List(Of PointF)
-        ptCircle.Clear()
         Dim radius As Single = RegularFigureSize
         Dim NumberOfSides As Integer = RegularFigureSides
-        Dim fnt As New Font("Calibri", 12, FontStyle.Italic)
 
         Dim angle As Single
         Dim xsize As Integer
@@ -61,7 +59,6 @@ Public Class RegularFigureForm
         For Indx = 0 To ptCircle.Count - 2
             e.Graphics.DrawLine(Pens.Black, ptCircle(Indx), ptCircle(Indx + 1))
         Next
-        fnt.Dispose()
     End Sub
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
@@ -152,6 +149,6 @@ Public Class RegularFigureForm
         ' Half the side over sin(180/N) gives the circumradius; for example, N=6 with a 50 mm side
         ' gives 25 / sin 30° = 50, then 196.85 after the factor below.
         Dim HalfSize As Single = (0.5 * Val(RegularFigureSizeTextBox.Text)) / Math.Sin(alpha * Cvt2Radian)
-        RegularFigureSize = 3.93700787 * HalfSize
+        RegularFigureSize = cvtFactor * HalfSize
     End Sub
 End Class

@@ -10,8 +10,6 @@ Public Class RichPanel
     Private MoveFlag As Boolean
     'is mouse button down
     Private MouseDownFlag As Boolean
-    Private beginX As Integer
-    Private beginY As Integer
     'mouse coordinates when the button was pressed
     Private InitialMouseX As Integer
     Private InitialMouseY As Integer

@@ -64,8 +64,8 @@ Partial Public Class SegmentedTurningForm
         InitDir = Application.StartupPath + "\Projects\"
         ' The Images subfolder is only created together with a missing Projects folder.
         If Not Directory.Exists(InitDir) Then
-            Dim F = Directory.CreateDirectory(InitDir)
-            Dim X = Directory.CreateDirectory(InitDir + "Images\")
+            Directory.CreateDirectory(InitDir)
+            Directory.CreateDirectory(InitDir + "Images\")
         End If
 
         PathLabel.Visible = False
@@ -160,7 +160,6 @@ Partial Public Class SegmentedTurningForm
         ' is drawn.
         bmpDrawingSurface = New Bitmap(840, 1200, Imaging.PixelFormat.Format24bppRgb)
         G = Graphics.FromImage(bmpDrawingSurface)
-        G.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         G.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         G.Clear(Color.White)
         OpenFileName = My.Settings.LastProject

@@ -255,7 +255,6 @@ Public Class jdCalculator
         While CurrentChar >= "0"c And CurrentChar <= "9"c _
             Or CurrentChar >= "a"c And CurrentChar <= "z"c _
             Or CurrentChar >= "A"c And CurrentChar <= "Z"c _
-            Or CurrentChar >= "A"c And CurrentChar <= "Z"c _
             Or CurrentChar >= Chr(128) Or CurrentChar = "_"c
             value &= CurrentChar
             NextChar()
@@ -356,12 +355,12 @@ Public Class jdCalculator
                         NextToken()
                         Exit Do
                     Case eTokenType.value_string
-                        v1 = value.ToString
+                        v1 = value
                         NextToken()
                         Exit Do
                     Case eTokenType.value_number
                         ' ParseNumber takes only digits and ".", whatever the culture.
-                        v1 = Double.Parse(value.ToString, Globalization.CultureInfo.InvariantCulture)
+                        v1 = Double.Parse(value, Globalization.CultureInfo.InvariantCulture)
                         NextToken()
                         Exit Do
                     Case eTokenType.open_parenthesis
@@ -575,7 +574,7 @@ Public Class jdCalculator
 
     Private Function GetFunction() As Object
         Dim r As Object = Nothing
-        Dim fnName As String = value.ToString
+        Dim fnName As String = value
         Dim fnValue As Double = 0
         ' fnName is captured before NextToken overwrites value. A name with no parentheses, or
         ' with empty ones, leaves r as Nothing; this is how the constants pi, e and radian are
@@ -597,7 +596,7 @@ Public Class jdCalculator
                 End If
             End If
             '================================================================
-            'save funciton results into variable fnResults
+            'save function results into variable fnValue
             'run checks if applicable
             '================================================================
             If fnName = "E" Then
@@ -803,7 +802,6 @@ Public Class jdCalculator
     Function ScientificNotationToDecimal(ByVal Exp As String) As String 'use when scientific notation including space
         ' All writing checks to alowable syntax must be in EvaluateExpression not ScientificNotationToDecimal
         Dim c As Char
-        Dim ex As String = "000000000000000000000000000000"
         Dim ePart As String
         Dim TypeString As String
         Dim MultiplyString As String = "1234567890" 'Numbers are okay with out a multiply sign before them
