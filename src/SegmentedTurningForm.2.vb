@@ -615,7 +615,7 @@ Partial Public Class SegmentedTurningForm
                     End If
 
                 Case 3 ' mitre angle
-                    If Not Single.TryParse(CStr(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value), Globalization.NumberStyles.Float, Invariant, tempSingle) Then tempSingle = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+                    tempSingle = CellSingle(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex))
                     SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), tempSingle.ToString("0.00", Invariant))
                     If LinkNumberOfSegmentsAndAngle Then
                         ' This is the inverse of the segment-count link. For example, an angle of
@@ -625,7 +625,7 @@ Partial Public Class SegmentedTurningForm
                     End If
 
                 Case 4, 5, 6 ' Thickness,Width,Radius
-                    If Not Single.TryParse(CStr(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value), Globalization.NumberStyles.Float, Invariant, singleResult) Then singleResult = CSng(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+                    singleResult = CellSingle(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex))
                     SetCell(DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex), singleResult.ToString("0.00", Invariant))
 
             End Select
@@ -639,6 +639,14 @@ Partial Public Class SegmentedTurningForm
         ErrorValue = String.Empty
 
     End Sub
+    ''' <summary>
+    ''' Reads a cell's number as the grid writes it, with a "."; a typed number that does not read so
+    ''' is read in the user's culture. Text that is no number throws.
+    ''' </summary>
+    Private Function CellSingle(ByVal Cell As DataGridViewCell) As Single
+        If Single.TryParse(CStr(Cell.Value), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, CellSingle) Then Exit Function
+        Return CSng(Cell.Value)
+    End Function
     ''' <summary>
     ''' Writes the value only when it differs. Mono raises CellValueChanged whenever a Value is set,
     ''' .NET only on a change, so an equal write would call the handler again without end.
